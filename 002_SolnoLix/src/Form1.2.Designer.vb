@@ -1,0 +1,49 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button_Run As Button
+    Friend WithEvents GroupBox_AutoRun As GroupBox
+    Friend WithEvents ToolTip1 As ToolTip
+    Friend WithEvents Button_AutoRunSettings As Button
+    Friend WithEvents RadioButton_AutoRunOff As RadioButton
+    Friend WithEvents RadioButton_AutoRunOn As RadioButton
+    Friend WithEvents DataGridView1 As DataGridView
+    Friend WithEvents GroupBox_Save As GroupBox
+    Friend WithEvents ComboBox_SaveName As ComboBox
+    Friend WithEvents Label2 As Label
+    Friend WithEvents Button_NewFile As Button
+    Friend WithEvents Button_ReadFile As Button
+    Friend WithEvents Button_DeleteFile As Button
+    Friend WithEvents Button_OverwriteSave As Button
+    Friend WithEvents StatusStrip1 As StatusStrip
+    Friend WithEvents Button_End As Button
+    Friend WithEvents StatusLabel1 As ToolStripStatusLabel
+    Friend WithEvents Button_MoveOption As Button
+    Friend WithEvents Timer_AutoRun As Timer
+    Friend WithEvents NotifyIcon1 As NotifyIcon
+    Friend WithEvents ContextMenuStrip_TaskTray As ContextMenuStrip
+    Friend WithEvents TaskTrayMenu_End As ToolStripMenuItem
+    Friend WithEvents Button_LogDelete As Button
+    Friend WithEvents Button_ErrLog As Button
+    Friend WithEvents Label_Version As Label
+    Friend WithEvents TaskTrayMenu_FormShow As ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip_Row As ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem_RowInsert1 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_RowDelete1 As ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip_Cell As ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem_CellDataDelete1 As ToolStripMenuItem
+    Friend WithEvents 行の操作RToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_RowInsert2 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_RowDelete2 As ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip_ColSort As ContextMenuStrip
+    Friend WithEvents ソートSToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_SortS2 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_SortO2 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_RunningNo1 As ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip_Col As ContextMenuStrip
+    Friend WithEvents ソートSToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_SortS1 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_SortO1 As ToolStripMenuItem
+    Friend WithEvents ソートSToolStripMenuItem2 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_SortS3 As ToolStripMenuItem
+End Class

@@ -1,0 +1,51 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripMenuItem_SortO3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MoveMode As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents FindFileName As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents SourceFolder As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DestinationFolder As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents SubFolderFind As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents Sort As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Panel_RunningInfo As System.Windows.Forms.Panel
+    Friend WithEvents Button_RICancel As System.Windows.Forms.Button
+    Friend WithEvents ProgressBar_RI As System.Windows.Forms.ProgressBar
+    Friend WithEvents Label_RIPath As System.Windows.Forms.Label
+    Friend WithEvents Label_RIProgress As System.Windows.Forms.Label
+    Friend WithEvents Label_RIMode As System.Windows.Forms.Label
+    Friend WithEvents ContextMenuStrip_CellSort As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem_CellDataDelete2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 行の操作RToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_RowInsert3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_RowDelete3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ソートSToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_SortS4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_SortO4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_RunningNo2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem_Cut3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_Copy3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_Paste3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_CellDataDelete3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem_Cut1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_Copy1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_Paste1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem_Cut2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_Copy2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_Paste2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton_Undo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton_Redo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton_Cut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton_Copy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton_Paste As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton_DataDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton_RowInsert As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton_RowDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton_RowUp As System.Windows.Forms.ToolStripButton
+End Class
