@@ -102,7 +102,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub AppSettingsLoad()
-        ' Missing keys give a 50,50 origin and a zero width and height.
+        ' Missing keys give a 50,50 origin and the minimum width and height.
         Me.SetDesktopBounds(FileIO.Ini.GetPrivateProfileInt(SaveItem_App.Section,
                                                             SaveItem_App.Form_Left,
                                                             50, INI_FILE),
@@ -111,10 +111,10 @@ Partial Public Class Form1
                                                             50, INI_FILE),
                             FileIO.Ini.GetPrivateProfileInt(SaveItem_App.Section,
                                                             SaveItem_App.Form_Width,
-                                                            0, INI_FILE),
+                                                            Me.MinimumSize.Width, INI_FILE),
                             FileIO.Ini.GetPrivateProfileInt(SaveItem_App.Section,
                                                             SaveItem_App.Form_Height,
-                                                            0, INI_FILE))
+                                                            Me.MinimumSize.Height, INI_FILE))
         ' The state is applied after the bounds, so returning to Normal uses the restored bounds.
         Me.WindowState = CType(FileIO.Ini.GetPrivateProfileInt(SaveItem_App.Section,
                                                                SaveItem_App.Form_WindowState,
