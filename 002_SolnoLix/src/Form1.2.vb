@@ -102,7 +102,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub AppSettingsLoad()
-        ' Missing keys give a 50,50 origin and the minimum width and height.
+        ' Missing keys give a 50,50 origin and the minimum width and height. A manual start position keeps them, as on
+        ' Windows: Mono would centre the form after Load.
+        Me.StartPosition = FormStartPosition.Manual
         Me.SetDesktopBounds(FileIO.Ini.GetPrivateProfileInt(SaveItem_App.Section,
                                                             SaveItem_App.Form_Left,
                                                             50, INI_FILE),
