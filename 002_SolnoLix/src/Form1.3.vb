@@ -214,7 +214,7 @@ Partial Public Class Form1
 
         ElseIf e.ColumnIndex = 3 And -1 < e.RowIndex Then
             Dim sdd As SelectDirectoryDialog = New SelectDirectoryDialog("移動先フォルダの指定", _
-                                                                         fbd, _
+                                                                         fbd2, _
                                                                          CStr(DataGridView1.Item(3, e.RowIndex).Value))
 
             If sdd.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
@@ -353,9 +353,10 @@ Partial Public Class Form1
 #End Region
 
 #Region "DataGridView作成時の初期設定"
-    Private Sub DataGridView1_RowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles DataGridView1.RowsAdded
+    Private Sub DataGridView1_RowsAdded(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataGridView1.RowsAdded, DataGridView1.UserAddedRow
         ' Every row is visited, not just the added range. Existing values are kept because
-        ' defaults are set only on empty cells.
+        ' defaults are set only on empty cells. UserAddedRow too: Mono raises no RowsAdded for the
+        ' new row that follows a row the user has typed.
         For r As Int32 = 0 To DataGridView1.RowCount - 1
             '行ヘッダにコンテキストメニューの設定
             DataGridView1.Rows(r).HeaderCell.ContextMenuStrip = ContextMenuStrip_Row

@@ -17,18 +17,32 @@ Partial Public Class Form1
                 'セルデータ削除
                 SelectedCellsDataDelete()
             ' KeyData holds the key plus its modifiers, so only plain Ctrl+Z matches, and
-            ' Ctrl+Shift+Z does not.
+            ' Ctrl+Shift+Z does not. A Ctrl key handled here is suppressed: Mono's grid would start a
+            ' cell edit with it.
             Case Keys.Z Or Keys.Control
                 undoRedoManager.Undo()
+                e.SuppressKeyPress = True
             Case Keys.Y Or Keys.Control
                 undoRedoManager.Redo()
+                e.SuppressKeyPress = True
             Case Keys.X Or Keys.Control
                 SelectedCellDataCutting()
+                e.SuppressKeyPress = True
             Case Keys.V Or Keys.Control
                 SelectedCellDataPaste()
+                e.SuppressKeyPress = True
             Case Keys.S Or Keys.Control
                 DataSave(SaveType.Overwrite)
+                e.SuppressKeyPress = True
         End Select
+    End Sub
+
+    ''' <summary>
+    ''' Mono's grid starts a cell edit on the key-up of a letter too, Ctrl held or not, so the key-up of a
+    ''' shortcut above would leave the cell in edit mode. On Windows no edit starts on a key-up.
+    ''' </summary>
+    Private Sub DataGridView1_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+        e.Handled = ActiveControl Is DataGridView1 AndAlso e.KeyCode >= Keys.A AndAlso e.KeyCode <= Keys.Z
     End Sub
 
     ''' <summary>選択されているセルデータを切り取る</summary>
@@ -327,10 +341,14 @@ Partial Public Class Form1
     ''' <summary>グリッドのセル編集後</summary>
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
         ' An edit that leaves the text unchanged adds no undo entry. VB string comparison treats
-        ' Nothing as "", so an empty cell counts as unchanged.
-        If cellEdit_beginStr <> CStr(DataGridView1(e.ColumnIndex, e.RowIndex).Value) Then
-            undoRedoManager.FirstDo(New CellDataChangeCommand(CommonStructure.CommandText.CellDataEdit, cellEdit_beforeData, DataCommand.GetDataFromDgv(DataGridView1), DataGridView1, AddressOf SetModeCell))
-        End If
+        ' Nothing as "", so an empty cell counts as unchanged. The comparison waits until the edit is
+        ' committed: Mono raises this event before a typed new row is committed and its value read.
+        Dim beginStr As String = cellEdit_beginStr, beforeData() As Data = cellEdit_beforeData
+        BeginInvoke(Sub()
+                        If beginStr <> CStr(DataGridView1(e.ColumnIndex, e.RowIndex).Value) Then
+                            undoRedoManager.FirstDo(New CellDataChangeCommand(CommonStructure.CommandText.CellDataEdit, beforeData, DataCommand.GetDataFromDgv(DataGridView1), DataGridView1, AddressOf SetModeCell))
+                        End If
+                    End Sub)
     End Sub
 
     ''' <summary>切り取り</summary>
