@@ -168,6 +168,27 @@ Partial Public Class Form1
         Return TopLeft
     End Function
 
+    ''' <summary>
+    ''' The grid's menu is made the menu of the cell, column header or row header under the pointer: Mono shows
+    ''' only the grid's own menu, none of its cells'. Windows shows the same cell menu itself.
+    ''' </summary>
+    Private Sub DataGridView1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView1.MouseDown
+        Dim hit As DataGridView.HitTestInfo = DataGridView1.HitTest(e.X, e.Y)
+        Select Case hit.Type
+            Case DataGridViewHitTestType.Cell
+                DataGridView1.ContextMenuStrip = DataGridView1(hit.ColumnIndex, hit.RowIndex).ContextMenuStrip
+            Case DataGridViewHitTestType.ColumnHeader
+                DataGridView1.ContextMenuStrip = DataGridView1.Columns(hit.ColumnIndex).HeaderCell.ContextMenuStrip
+            Case DataGridViewHitTestType.RowHeader
+                DataGridView1.ContextMenuStrip = DataGridView1.Rows(hit.RowIndex).HeaderCell.ContextMenuStrip
+            Case Else
+                DataGridView1.ContextMenuStrip = Nothing
+                Exit Sub
+        End Select
+        ' Mono raises no cell mouse events for the headers, so the right-click is taken here as well.
+        DataGridView1_CellMouseUp(sender, New DataGridViewCellMouseEventArgs(hit.ColumnIndex, hit.RowIndex, e.X, e.Y, e))
+    End Sub
+
     ''' <summary>DataGridView1_CellMouseUp</summary>
     Private Sub DataGridView1_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseUp
         If e.Button <> Windows.Forms.MouseButtons.Right Then
