@@ -9,6 +9,7 @@ Friend Module Ui
 
     Private ReadOnly answers As New Queue(Of Action(Of Form))
     Private unexpected As String
+    Private posted As Boolean
 
     ''' <summary>Runs body on a new UI thread, without Settings.ini and ErrLog.txt before and after it.</summary>
     Sub Run(body As Action)
@@ -28,15 +29,64 @@ Friend Module Ui
             End Sub)
         thread.SetApartmentState(Threading.ApartmentState.STA)
         thread.Start()
-        thread.Join()
+        If Not thread.Join(TimeSpan.FromMinutes(2)) Then
+            thread.Abort()
+            Throw New TimeoutException("the test did not end; a dialog may be left unanswered")
+        End If
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
-    Function ShowForm1() As Form1
+    ''' <summary>A Form1 made and shown as the program shows it, its grid given these rows (mode, pattern, source,
+    ''' destination, subfolder, sort).</summary>
+    Function ShowForm1(ParamArray rows As String()()) As Form1
         Dim form As New Form1
         form.Show()
         Application.DoEvents()
+        For Each row In rows
+            form.SetModeCell(0, form.DataGridView1.Rows.Add(row), row(0))
+        Next
         Return form
+    End Function
+
+    ''' <summary>The text of a column, row by row ("" for an empty cell), the placeholder row left out.</summary>
+    Function Column(form As Form1, col As Integer) As String()
+        Dim g = form.DataGridView1
+        Return Enumerable.Range(0, g.RowCount - 1).Select(Function(r) If(CStr(g(col, r).Value), "")).ToArray()
+    End Function
+
+    ''' <summary>A private member of form, such as its undo manager.</summary>
+    Function Member(form As Object, name As String) As Object
+        Const flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Dim field = form.GetType().GetField(name, flags)
+        Return If(field IsNot Nothing, field.GetValue(form), form.GetType().GetProperty(name, flags).GetValue(form))
+    End Function
+
+    ''' <summary>Types text into a cell through the grid's editing control, as a user does.</summary>
+    Sub TypeInto(form As Form1, col As Integer, row As Integer, text As String)
+        Dim g = form.DataGridView1
+        g.CurrentCell = g(col, row)
+        g.BeginEdit(False)
+        g.EditingControl.Text = text
+        g.NotifyCurrentCellDirty(True)
+        g.EndEdit()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Right-clicks a cell, a column header (row -1) or a row header (col -1), with Mono's mouse events.</summary>
+    Sub RightClick(form As Form1, col As Integer, row As Integer)
+        Dim g = form.DataGridView1
+        Dim x = If(col = -1, g.RowHeadersWidth \ 2, g.GetColumnDisplayRectangle(col, False).X + 3)
+        Dim y = If(row = -1, g.ColumnHeadersHeight \ 2, g.GetRowDisplayRectangle(row, False).Y + 3)
+        Dim e As New MouseEventArgs(MouseButtons.Right, 1, x, y, 0)
+        Raise(form, "DataGridView1_MouseDown", g, e)
+        If col >= 0 AndAlso row >= 0 Then Raise(form, "DataGridView1_CellMouseUp", g, New DataGridViewCellMouseEventArgs(col, row, 3, 3, e))
+    End Sub
+
+    ''' <summary>Presses a key on Form1, as its KeyDown (with KeyPreview) sees it.</summary>
+    Function Key(form As Form1, keyData As Keys) As KeyEventArgs
+        Dim e As New KeyEventArgs(keyData)
+        Raise(form, "DataGridView1_KeyDown", form, e)
+        Return e
     End Function
 
     ''' <summary>Calls one of form's own event handlers, as its event does.</summary>
@@ -56,6 +106,7 @@ Friend Module Ui
             answers.Enqueue(dialog)
         Next
         unexpected = Nothing
+        posted = False
         Using timer As New Timer With {.Interval = 50}
             AddHandler timer.Tick, AddressOf AnswerDialog
             timer.Start()
@@ -66,15 +117,24 @@ Friend Module Ui
         Assert.Equal(0, answers.Count)
     End Sub
 
+    ''' <summary>
+    ''' Answers the topmost dialog. The answer is posted, not run in the Tick: Mono fires no Tick while one runs,
+    ''' and an answer may open a dialog of its own.
+    ''' </summary>
     Private Sub AnswerDialog(sender As Object, e As EventArgs)
         Dim dialog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
-        If dialog Is Nothing Then Return
+        If dialog Is Nothing OrElse posted Then Return
         If answers.Count = 0 Then
             unexpected = "unexpected dialog: " & dialog.Text & " " & String.Join(" ", Texts(dialog))
             dialog.DialogResult = DialogResult.Cancel
             Return
         End If
-        answers.Dequeue()(dialog)
+        Dim answer = answers.Dequeue()
+        posted = True
+        dialog.BeginInvoke(Sub()
+                               posted = False
+                               answer(dialog)
+                           End Sub)
     End Sub
 
     ''' <summary>Answers a dialog with the button that shows text.</summary>
@@ -87,6 +147,14 @@ Friend Module Ui
         Return Sub(dialog)
                    Controls(dialog).OfType(Of TextBox)().First().Text = text
                    Press(button)(dialog)
+               End Sub
+    End Function
+
+    ''' <summary>Answers a number dialog (ValDialog) with n, then OK.</summary>
+    Function Number(n As Integer) As Action(Of Form)
+        Return Sub(dialog)
+                   Controls(dialog).OfType(Of NumericUpDown)().First().Value = n
+                   Press("OK")(dialog)
                End Sub
     End Function
 

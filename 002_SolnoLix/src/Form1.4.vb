@@ -95,7 +95,8 @@ Partial Public Class Form1
         End If
 
         'クリップボードのデータを行列データへ
-        Dim clipRowData() As String = clipboardText.Split(New String() {vbCrLf}, StringSplitOptions.None)
+        ' Rows copied from Mono's grid are separated by LF alone.
+        Dim clipRowData() As String = clipboardText.Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
         RowCount = 0
         ColCount = 0
         AddRowCount = 0
