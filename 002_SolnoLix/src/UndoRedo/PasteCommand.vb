@@ -24,13 +24,12 @@ Public Class PasteCommand
     Me.dgv = dgv
   End Sub
   ''' <summary>
-  ''' Removes addRowCount rows at RowCount - 2, which skips the last row, then writes back the
-  ''' pre-paste snapshot. Example: 10 rows and addRowCount 3 remove index 8 three times, leaving 7.
+  ''' Removes addRowCount rows, each time the one at RowCount - 2, which skips the last row, then writes
+  ''' back the pre-paste snapshot. Example: 10 rows and addRowCount 3 remove index 8, 7 and 6, leaving 7.
   ''' </summary>
   Public Sub Undo() Implements ICommand.Undo
-    Dim removeIndex As Integer = dgv.RowCount - 2
     For i As Integer = 1 To addRowCount
-      dgv.Rows.RemoveAt(removeIndex)
+      dgv.Rows.RemoveAt(dgv.RowCount - 2)
     Next
     SetDataToDgv(dgv, beforeData)
   End Sub
