@@ -585,8 +585,8 @@ Partial Public Class Form1
 #End Region
 
     Private Sub Button_ErrLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_ErrLog.Click
-        ' The file opens in its associated program through the shell.
-        System.Diagnostics.Process.Start(errLogFile)
+        ' The file opens in its associated program through the shell; off Windows, through the desktop's opener.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & errLogFile.Replace("\", "/") & """") Else System.Diagnostics.Process.Start(errLogFile)
     End Sub
 
 #Region "選択セルのデータ消去"
