@@ -11,28 +11,43 @@ Friend Module Ui
     Private unexpected As String
     Private posted As Boolean
 
-    ''' <summary>Runs body on a new UI thread, without Settings.ini and ErrLog.txt before and after it.</summary>
-    Sub Run(body As Action)
-        Dim failure As Exception = Nothing
-        Dim thread As New Threading.Thread(
-            Sub()
-                Try
-                    File.Delete(IniFile)
-                    File.Delete(ErrLogFile)
-                    body()
-                Catch ex As Exception
-                    failure = ex
-                Finally
-                    File.Delete(IniFile)
-                    File.Delete(ErrLogFile)
-                End Try
-            End Sub)
+    ''' <summary>
+    ''' The one UI thread of all tests: Mono's WindowsFormsSynchronizationContext posts to the thread that first made
+    ''' it, so a run's awaits go on only while that thread lives.
+    ''' </summary>
+    Private ReadOnly work As New Concurrent.BlockingCollection(Of Action)
+    Private ReadOnly uiThread As Threading.Thread = StartUiThread()
+
+    Private Function StartUiThread() As Threading.Thread
+        Dim thread As New Threading.Thread(Sub()
+                                               For Each item In work.GetConsumingEnumerable()
+                                                   item()
+                                               Next
+                                           End Sub) With {.IsBackground = True}
         thread.SetApartmentState(Threading.ApartmentState.STA)
         thread.Start()
-        If Not thread.Join(TimeSpan.FromMinutes(2)) Then
-            thread.Abort()
-            Throw New TimeoutException("the test did not end; a dialog may be left unanswered")
-        End If
+        Return thread
+    End Function
+
+    ''' <summary>Runs body on the UI thread, without Settings.ini and ErrLog.txt before and after it.</summary>
+    Sub Run(body As Action)
+        Dim failure As Exception = Nothing
+        Using done As New Threading.ManualResetEventSlim()
+            work.Add(Sub()
+                         Try
+                             File.Delete(IniFile)
+                             File.Delete(ErrLogFile)
+                             body()
+                         Catch ex As Exception
+                             failure = ex
+                         Finally
+                             File.Delete(IniFile)
+                             File.Delete(ErrLogFile)
+                             done.Set()
+                         End Try
+                     End Sub)
+            If Not done.Wait(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("the test did not end; a dialog may be left unanswered")
+        End Using
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
