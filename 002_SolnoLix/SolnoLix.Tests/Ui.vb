@@ -104,6 +104,15 @@ Friend Module Ui
         Return e
     End Function
 
+    ''' <summary>Handles the UI thread's messages until done, for two seconds at most.</summary>
+    Sub Pump(done As Func(Of Boolean))
+        Dim ends = Date.Now.AddSeconds(2)
+        While Not done() AndAlso Date.Now < ends
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
     ''' <summary>Calls one of form's own event handlers, as its event does.</summary>
     Sub Raise(form As Object, handler As String, sender As Object, e As EventArgs)
         Dim method = form.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
