@@ -4,10 +4,6 @@ Public Class GridRuleTests
     Private Shared ReadOnly RowB As String() = {"コピー", "b.txt", "/b", "/y", "検索する", "2"}
     Private Shared ReadOnly RowC As String() = {"削除", "c.txt", "/c", "", "検索しない", "3"}
 
-    Private Shared Function Undo(form As Form1) As UndoRedo.UndoRedoManager
-        Return DirectCast(Member(form, "undoRedoManager"), UndoRedo.UndoRedoManager)
-    End Function
-
     Private Shared Sub Paste(form As Form1, text As String, col As Integer, row As Integer)
         Clipboard.SetText(text)
         form.DataGridView1.ClearSelection()

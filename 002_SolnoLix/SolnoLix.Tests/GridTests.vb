@@ -4,10 +4,6 @@ Public Class GridTests
     Private Shared ReadOnly RowB As String() = {"コピー", "b.txt", "/src", "/dst", "検索する", "2"}
     Private Shared ReadOnly RowC As String() = {"削除", "c.txt", "/src", "", "検索しない", "3"}
 
-    Private Shared Function Undo(form As Form1) As UndoRedo.UndoRedoManager
-        Return DirectCast(Member(form, "undoRedoManager"), UndoRedo.UndoRedoManager)
-    End Function
-
     Private Shared Sub Click(form As Form1, col As Integer, row As Integer, ParamArray dialogs As Action(Of Form)())
         [Step](Sub() Raise(form, "DataGridView1_CellClick", form.DataGridView1, New DataGridViewCellEventArgs(col, row)), dialogs)
     End Sub

@@ -76,6 +76,11 @@ Friend Module Ui
         Return If(field IsNot Nothing, field.GetValue(form), form.GetType().GetProperty(name, flags).GetValue(form))
     End Function
 
+    ''' <summary>Form1's undo manager.</summary>
+    Function Undo(form As Form1) As UndoRedo.UndoRedoManager
+        Return DirectCast(Member(form, "undoRedoManager"), UndoRedo.UndoRedoManager)
+    End Function
+
     ''' <summary>Types text into a cell through the grid's editing control, as a user does.</summary>
     Sub TypeInto(form As Form1, col As Integer, row As Integer, text As String)
         Dim g = form.DataGridView1
