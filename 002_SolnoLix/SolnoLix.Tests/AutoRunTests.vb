@@ -90,12 +90,11 @@ Public Class AutoRunTests
                 ard.RadioButton_EveryTime.Checked = True
                 ard.NumericUpDown_Hour.Value = 0
                 ard.NumericUpDown_Min.Value = 1
-                Dim secCount = form.GetType().GetField("secCount", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-                secCount.SetValue(form, 60)
+                SetMember(form, "secCount", 60)
                 ran.Add(Tick(form))
                 Assert.True(Date.Now.Second = 0, "the ticks took longer than a second")
                 Assert.Equal({False, True, True, True}, ran)
-                Assert.Equal(0, secCount.GetValue(form))
+                Assert.Equal(0, Member(form, "secCount"))
                 Assert.False(Tick(form))
 
                 ard.RadioButton_Once.Checked = True

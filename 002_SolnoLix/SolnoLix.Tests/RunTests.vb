@@ -32,11 +32,7 @@ Public Class RunTests
     Private Shared Sub RunNow(form As Form1, ParamArray messages As Action(Of Form)())
         [Step](Sub()
                    form.Button_Run.PerformClick()
-                   Dim ends = Date.Now.AddSeconds(30)
-                   While CBool(Member(form, "running")) AndAlso Date.Now < ends
-                       Application.DoEvents()
-                       Threading.Thread.Sleep(20)
-                   End While
+                   Pump(Function() Not CBool(Member(form, "running")), 30)
                End Sub, {Press("OK")}.Concat(messages).ToArray())
         Assert.False(CBool(Member(form, "running")))
     End Sub

@@ -69,12 +69,18 @@ Friend Module Ui
         Return Enumerable.Range(0, g.RowCount - 1).Select(Function(r) If(CStr(g(col, r).Value), "")).ToArray()
     End Function
 
+    Private Const PrivateMembers = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+
     ''' <summary>A private member of form, such as its undo manager.</summary>
     Function Member(form As Object, name As String) As Object
-        Const flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
-        Dim field = form.GetType().GetField(name, flags)
-        Return If(field IsNot Nothing, field.GetValue(form), form.GetType().GetProperty(name, flags).GetValue(form))
+        Dim field = form.GetType().GetField(name, PrivateMembers)
+        Return If(field IsNot Nothing, field.GetValue(form), form.GetType().GetProperty(name, PrivateMembers).GetValue(form))
     End Function
+
+    ''' <summary>Sets a private field of form, such as its running flag.</summary>
+    Sub SetMember(form As Object, name As String, value As Object)
+        form.GetType().GetField(name, PrivateMembers).SetValue(form, value)
+    End Sub
 
     ''' <summary>Form1's undo manager.</summary>
     Function Undo(form As Form1) As UndoRedo.UndoRedoManager
@@ -109,9 +115,9 @@ Friend Module Ui
         Return e
     End Function
 
-    ''' <summary>Handles the UI thread's messages until done, for two seconds at most.</summary>
-    Sub Pump(done As Func(Of Boolean))
-        Dim ends = Date.Now.AddSeconds(2)
+    ''' <summary>Handles the UI thread's messages until done, for the given seconds at most.</summary>
+    Sub Pump(done As Func(Of Boolean), Optional seconds As Integer = 2)
+        Dim ends = Date.Now.AddSeconds(seconds)
         While Not done() AndAlso Date.Now < ends
             Application.DoEvents()
             Threading.Thread.Sleep(10)

@@ -85,7 +85,7 @@ Public Class WindowTests
         Ui.Run(
             Sub()
                 Dim form = ShowForm1()
-                form.GetType().GetField("running", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(form, True)
+                SetMember(form, "running", True)
                 [Step](AddressOf form.Close, Press("OK"))
                 Assert.False(form.IsDisposed)
                 Assert.True(form.Visible)
