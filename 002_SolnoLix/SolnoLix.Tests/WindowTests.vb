@@ -61,6 +61,23 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Sub J15_AnEditBeforeMinimizingIsStillThereWhenTheTrayIconBringsTheWindowBack()
+        Ui.Run(
+            Sub()
+                Dim form = ShowForm1(Row)
+                [Step](AddressOf form.Button_NewFile.PerformClick, Type("set", "OK"))
+                TypeInto(form, 5, 0, "9")
+                form.WindowState = FormWindowState.Minimized
+                Pump(Function() Not form.Visible)
+                Raise(form, "NotifyIcon1_MouseClick", form.NotifyIcon1, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                Application.DoEvents()
+                Assert.True(form.Visible)
+                Assert.Equal({"9"}, Column(form, 5))
+                form.Dispose()
+            End Sub)
+    End Sub
+
+    <Fact>
     Sub J16_CloseAsksFirst_WritesTheWindowState_BoundsAfterAResize()
         Ui.Run(
             Sub()

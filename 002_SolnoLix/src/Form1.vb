@@ -114,6 +114,10 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
+        ' Mono raises Load again when ShowInTaskbar recreates the window; Windows raises it once.
+        Static loaded As Boolean
+        If loaded Then Exit Sub
+        loaded = True
         Me.Initialize()
 
     End Sub
