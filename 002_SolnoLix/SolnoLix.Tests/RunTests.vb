@@ -151,6 +151,48 @@ Public Class RunTests
             End Sub)
     End Sub
 
+    <Runtime.InteropServices.DllImport("libX11")>
+    Private Shared Function XOpenDisplay(name As IntPtr) As IntPtr
+    End Function
+    <Runtime.InteropServices.DllImport("libX11")>
+    Private Shared Function XDefaultRootWindow(display As IntPtr) As IntPtr
+    End Function
+    <Runtime.InteropServices.DllImport("libX11")>
+    Private Shared Function XTranslateCoordinates(display As IntPtr, source As IntPtr, target As IntPtr, x As Integer, y As Integer, ByRef targetX As Integer, ByRef targetY As Integer, ByRef child As IntPtr) As Boolean
+    End Function
+    <Runtime.InteropServices.DllImport("libX11")>
+    Private Shared Function XCloseDisplay(display As IntPtr) As Integer
+    End Function
+
+    ''' <summary>The control whose window the X server shows topmost at a point of the screen, where a click would go.</summary>
+    Private Shared Function ControlShownAt(point As Drawing.Point) As Control
+        Dim display = XOpenDisplay(IntPtr.Zero)
+        Dim root = XDefaultRootWindow(display)
+        Dim window = root, child As IntPtr, x, y As Integer
+        While XTranslateCoordinates(display, root, window, point.X, point.Y, x, y, child) AndAlso child <> IntPtr.Zero
+            window = child
+        End While
+        XCloseDisplay(display)
+        Return Control.FromChildHandle(window)
+    End Function
+
+    <Fact>
+    Sub J10_AfterTheTrayTheRunPanelAndItsCancelButtonAreShownAboveTheGrid()
+        Ui.Run(
+            Sub()
+                Files(src, "1.txt", "2.txt")
+                Dim form = ShowForm1({"コピー", "*.txt", src, dst, "検索しない", ""})
+                form.WindowState = FormWindowState.Minimized
+                Pump(Function() Not form.Visible)
+                Raise(form, "NotifyIcon1_MouseClick", form.NotifyIcon1, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                Dim shown As Control = Nothing
+                AddHandler form.Label_RIProgress.TextChanged, Sub() If form.Label_RIProgress.Text = "(2/2)" Then shown = ControlShownAt(form.Button_RICancel.PointToScreen(New Drawing.Point(5, 5)))
+                RunNow(form)
+                Assert.Same(form.Button_RICancel, shown)
+                form.Dispose()
+            End Sub)
+    End Sub
+
     <Fact>
     Sub Run_WithNoValidRow_ShowsAMessage_OpensTheLog_TurnsAutoRunOff()
         Ui.Run(

@@ -149,6 +149,8 @@ MessageBoxButtons.OK, MessageBoxIcon.Error)
 				Me.Label_RIProgress.Text = String.Format("({0}/{1})", cnt, fileEnum.Count)
 				Me.Label_RIPath.Text = fullPath
 				Me.Panel_RunningInfo.Visible = True
+				' Mono stacks recreated child windows in reverse, so after the tray the grid would cover the panel.
+				Me.Panel_RunningInfo.BringToFront()
 				Me.Refresh()
 
 				If insertString = CommonStructure.ModeType.Move Then
