@@ -156,6 +156,20 @@ Public Class GridTests
     End Sub
 
     <Fact>
+    Sub J7_CtrlCCopiesTheSelectedRowAsTheCopyButtonDoes()
+        Ui.Run(
+            Sub()
+                Dim form = ShowForm1(RowA)
+                Clipboard.SetText("before")
+                form.DataGridView1.ClearSelection()
+                form.DataGridView1.Rows(0).Selected = True
+                Assert.True(Key(form, Keys.C Or Keys.Control).SuppressKeyPress)
+                Assert.Equal(String.Join(vbTab, RowA), Clipboard.GetText().TrimEnd(vbCr, vbLf))
+                form.Dispose()
+            End Sub)
+    End Sub
+
+    <Fact>
     Sub J8_CtrlZAndCtrlYUndoAndRedo_TheButtonsAndTooltipsFollow()
         Ui.Run(
             Sub()

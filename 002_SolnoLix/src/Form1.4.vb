@@ -25,6 +25,10 @@ Partial Public Class Form1
             Case Keys.Y Or Keys.Control
                 undoRedoManager.Redo()
                 e.SuppressKeyPress = True
+            Case Keys.C Or Keys.Control
+                ' Mono's grid copies only the current cell on Ctrl+C; the button's copy takes the selection.
+                SelectedCellDataCopy()
+                e.SuppressKeyPress = True
             Case Keys.X Or Keys.Control
                 SelectedCellDataCutting()
                 e.SuppressKeyPress = True
