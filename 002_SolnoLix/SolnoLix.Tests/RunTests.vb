@@ -182,9 +182,7 @@ Public Class RunTests
             Sub()
                 Files(src, "1.txt", "2.txt")
                 Dim form = ShowForm1({"コピー", "*.txt", src, dst, "検索しない", ""})
-                form.WindowState = FormWindowState.Minimized
-                Pump(Function() Not form.Visible)
-                Raise(form, "NotifyIcon1_MouseClick", form.NotifyIcon1, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                ThroughTheTray(form)
                 Dim shown As Control = Nothing
                 AddHandler form.Label_RIProgress.TextChanged, Sub() If form.Label_RIProgress.Text = "(2/2)" Then shown = ControlShownAt(form.Button_RICancel.PointToScreen(New Drawing.Point(5, 5)))
                 RunNow(form)

@@ -115,6 +115,13 @@ Friend Module Ui
         Return e
     End Function
 
+    ''' <summary>Minimizes form behind its tray icon, then brings it back with a left click on the icon.</summary>
+    Sub ThroughTheTray(form As Form1)
+        form.WindowState = FormWindowState.Minimized
+        Pump(Function() Not form.Visible)
+        Raise(form, "NotifyIcon1_MouseClick", form.NotifyIcon1, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+    End Sub
+
     ''' <summary>Handles the UI thread's messages until done, for the given seconds at most.</summary>
     Sub Pump(done As Func(Of Boolean), Optional seconds As Integer = 2)
         Dim ends = Date.Now.AddSeconds(seconds)

@@ -67,9 +67,7 @@ Public Class WindowTests
                 Dim form = ShowForm1(Row)
                 [Step](AddressOf form.Button_NewFile.PerformClick, Type("set", "OK"))
                 TypeInto(form, 5, 0, "9")
-                form.WindowState = FormWindowState.Minimized
-                Pump(Function() Not form.Visible)
-                Raise(form, "NotifyIcon1_MouseClick", form.NotifyIcon1, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                ThroughTheTray(form)
                 Application.DoEvents()
                 Assert.True(form.Visible)
                 Assert.Equal({"9"}, Column(form, 5))
