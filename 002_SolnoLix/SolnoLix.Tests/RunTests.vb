@@ -151,6 +151,21 @@ Public Class RunTests
             End Sub)
     End Sub
 
+    <Fact>
+    Sub Run_StartedFromTheRunButton_LeavesTheGridTakingKeys()
+        Ui.Run(
+            Sub()
+                Files(src, "a.txt")
+                Dim form = ShowForm1({"コピー", "*.txt", src, dst, "検索しない", ""})
+                form.Button_Run.Focus()
+                Pump(Function() form.Button_Run.Focused)
+                Assert.True(form.Button_Run.Focused)
+                RunNow(form)
+                Assert.True(form.DataGridView1.Focused)
+                form.Dispose()
+            End Sub)
+    End Sub
+
     <Runtime.InteropServices.DllImport("libX11")>
     Private Shared Function XOpenDisplay(name As IntPtr) As IntPtr
     End Function

@@ -89,6 +89,9 @@ Partial Public Class Form1
         ' ---------------------------------------------------
         '画面操作可能にする
         Call Me.FormControlsEnable(True)
+        ' Mono leaves the focus on the run button while the run disables it, and a click on the grid
+        ' then does not give the grid the keys; Windows moves the focus off a disabled control.
+        Me.DataGridView1.Focus()
 
         ' This must follow FormControlsEnable(True), which would otherwise re-enable the controls
         ' that auto-run mode keeps locked.
