@@ -85,6 +85,7 @@ namespace MivoZa.Tests
         {
             Ini.WritePrivateProfileString("SaveData0", "SaveName", "一つ目", path);
             Ini.WritePrivateProfileString("SaveData2", "SaveName", "検索する", path);
+            Ini.WritePrivateProfileString("SaveData20", "SaveName", "二十一個目", path);
 
             Assert.Equal(Ini.SectionNameReplaceRef.Success, Ini.SectionNameReplace("SaveData2", "SaveData1", path));
 
@@ -92,6 +93,7 @@ namespace MivoZa.Tests
             Assert.False(Ini.IsExistsPrivateProfileSection("SaveData2", path));
             Assert.Equal("検索する", Ini.GetPrivateProfileStringSs("SaveData1", "SaveName", path));
             Assert.Equal("一つ目", Ini.GetPrivateProfileStringSs("SaveData0", "SaveName", path));
+            Assert.Equal("二十一個目", Ini.GetPrivateProfileStringSs("SaveData20", "SaveName", path));
         }
 
         [Fact]

@@ -26,7 +26,7 @@ namespace MivoZa.Draw
             System.IntPtr _MDc = Win32API.CreateCompatibleDC(hdc);
             System.IntPtr _MSDc = Win32API.CreateCompatibleDC(hdc);
             _DBmp = Win32API.CreateCompatibleBitmap(hdc, drawRect.Width, drawRect.Height);
-            _Mask = Win32API.CreateBitmap(drawRect.Width, drawRect.Height, 1, 1, (System.IntPtr)1);
+            _Mask = Win32API.CreateBitmap(drawRect.Width, drawRect.Height, 1, 1, System.IntPtr.Zero);
             System.IntPtr _SMSBmp = Win32API.CreateCompatibleBitmap(hdc, drawRect.Width, drawRect.Height);
             System.IntPtr _OldS = Win32API.SelectObject(_SDc, _Bmp);
             System.IntPtr _OldD = Win32API.SelectObject(_DDc, _DBmp);

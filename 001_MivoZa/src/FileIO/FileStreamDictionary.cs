@@ -13,7 +13,9 @@ namespace MivoZa.FileIO
 
         public void Add(string fileName, FileShare fileShare)
         {
-            fs.Add(fileName, new FileStream(fileName, FileMode.Open, FileAccess.Read, fileShare));
+            var stream = new FileStream(fileName, FileMode.Open, FileAccess.Read, fileShare);
+            try { fs.Add(fileName, stream); }
+            catch { stream.Close(); throw; }
         }
 
         public void Close(string fileName)

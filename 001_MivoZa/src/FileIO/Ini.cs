@@ -112,8 +112,8 @@ namespace MivoZa.FileIO
                 //'['で始まり、']'で終わっていたらセクション行
                 if ((changeLine.Length > 0) && (changeLine[0].ToString() == "[") && (changeLine[changeLine.Length - 1].ToString() == "]"))
                 {
-                    //置き換え元の文字列該当箇所の置き換えを作る
-                    var oldToNewStr = changeLine.Replace(oldValue, newValue);
+                    //セクション名が置き換え元と一致する行だけ置き換えを作る
+                    var oldToNewStr = changeLine == "[" + oldValue + "]" ? "[" + newValue + "]" : changeLine;
 
                     var nameText = "";
                     //書き込み済みテキストの先頭行を取得する
