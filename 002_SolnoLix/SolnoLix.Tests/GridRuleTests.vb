@@ -33,6 +33,9 @@ Public Class GridRuleTests
                 Assert.Equal({"a.txt", "x1", "x2", "x3", "x4"}, Column(form, 1))
                 Undo(form).Undo()
                 Assert.Equal({"a.txt", "b.txt"}, Column(form, 1))
+
+                Paste(form, "t1" & vbCrLf, 1, 0)
+                Assert.Equal({"t1", "b.txt"}, Column(form, 1))
                 form.Dispose()
             End Sub)
     End Sub

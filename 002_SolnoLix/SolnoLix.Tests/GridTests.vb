@@ -151,6 +151,11 @@ Public Class GridTests
                 g(5, 1).Selected = True
                 Key(form, Keys.Delete)
                 Assert.Null(g(5, 1).Value)
+
+                RightClick(form, 1, -1)
+                Assert.Equal(0, g.SelectedCells.Count)
+                Key(form, Keys.X Or Keys.Control)
+                Assert.StartsWith("移動" & vbTab & "a.txt", Clipboard.GetText())
                 form.Dispose()
             End Sub)
     End Sub

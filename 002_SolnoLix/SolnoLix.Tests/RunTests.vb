@@ -135,6 +135,36 @@ Public Class RunTests
             End Sub)
     End Sub
 
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Shared Function setfsuid(uid As Integer) As Integer
+    End Function
+
+    <Fact>
+    Sub Run_ASubfolderThatCannotBeReadFailsItsRowAlone()
+        Ui.Run(
+            Sub()
+                Files(src, "a.txt", "b.log")
+                Dim denied = Path.Combine(src, "sub", "denied")
+                Directory.CreateDirectory(denied)
+                Dim form = ShowForm1({"コピー", "*.txt", src, dst, "検索する", ""},
+                                     {"移動", "*.log", src, dst, "検索しない", ""})
+                Process.Start("chmod", "000 " & denied).WaitForExit()
+                Process.Start("chmod", "666 " & ErrLogFile).WaitForExit()
+                ' Root reads any folder: the UI thread, which searches, takes another user's file rights for the run.
+                setfsuid(65534)
+                Try
+                    RunNow(form)
+                Finally
+                    setfsuid(0)
+                    Process.Start("chmod", "755 " & denied).WaitForExit()
+                End Try
+                Assert.Equal({"b.log"}, Listed(dst))
+                Assert.StartsWith("正常終了(1件のエラー検出。エラーログ参照。) - ", form.StatusLabel1.Text)
+                Assert.Contains("検索失敗(1行目)", LogLines().Single())
+                form.Dispose()
+            End Sub)
+    End Sub
+
     <Fact>
     Sub Run_CancelStopsAfterTheCurrentFile()
         Ui.Run(

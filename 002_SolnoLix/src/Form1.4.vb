@@ -52,7 +52,8 @@ Partial Public Class Form1
     ''' <summary>選択されているセルデータを切り取る</summary>
     Private Sub SelectedCellDataCutting()
         'クリップボードへ内容をコピーする
-        Clipboard.SetDataObject(DataGridView1.GetClipboardContent())
+        ' With no cell selected (a header right-click clears the selection) there is nothing to copy.
+        If DataGridView1.SelectedCells.Count > 0 Then Clipboard.SetDataObject(DataGridView1.GetClipboardContent())
         'セルデータ削除
         SelectedCellsDataDelete()
     End Sub
@@ -60,7 +61,8 @@ Partial Public Class Form1
     ''' <summary>選択されているセルデータをコピーする</summary>
     Private Sub SelectedCellDataCopy()
         'クリップボードへ内容をコピーする
-        Clipboard.SetDataObject(DataGridView1.GetClipboardContent())
+        ' With no cell selected (a header right-click clears the selection) there is nothing to copy.
+        If DataGridView1.SelectedCells.Count > 0 Then Clipboard.SetDataObject(DataGridView1.GetClipboardContent())
     End Sub
 
     ''' <summary>選択されているセルにデータを貼り付ける</summary>
@@ -101,6 +103,8 @@ Partial Public Class Form1
         'クリップボードのデータを行列データへ
         ' Rows copied from Mono's grid are separated by LF alone.
         Dim clipRowData() As String = clipboardText.Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
+        ' Copied text ends with a line break, which starts no further line.
+        If clipRowData.Length > 1 AndAlso clipRowData(clipRowData.Length - 1) = "" Then ReDim Preserve clipRowData(clipRowData.Length - 2)
         RowCount = 0
         ColCount = 0
         AddRowCount = 0

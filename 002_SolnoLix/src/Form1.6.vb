@@ -118,11 +118,24 @@ MessageBoxButtons.OK, MessageBoxIcon.Error)
 
 			Dim fileEnum() As String
 
-			If findModeList(i) = CommonStructure.FindType.Find Then
-				fileEnum = Directory.GetFiles(searchDirList(i), serachTargetList(i), SearchOption.AllDirectories)
-			Else
-				fileEnum = Directory.GetFiles(searchDirList(i), serachTargetList(i), SearchOption.TopDirectoryOnly)
-			End If
+			' A folder that cannot be read (such as an access-denied subfolder) fails the row's search; it is
+			' logged and counted as a failed file is, and the next row runs.
+			Try
+				If findModeList(i) = CommonStructure.FindType.Find Then
+					fileEnum = Directory.GetFiles(searchDirList(i), serachTargetList(i), SearchOption.AllDirectories)
+				Else
+					fileEnum = Directory.GetFiles(searchDirList(i), serachTargetList(i), SearchOption.TopDirectoryOnly)
+				End If
+			Catch ex As Exception
+				Dim errMessage As String = String.Format("{0} - 検索失敗({1}行目)「{2}」 ""{3}""",
+														 DateTime.Now, dgvnumberList(i), ex.Message.Replace(ControlChars.CrLf, ""), searchDirList(i))
+				Me.StatusLabel1.Text = errMessage
+				FileOpereation.TextWriter(Me.errLogFile, errMessage & ControlChars.CrLf,
+						   True, enc)
+
+				errCnt = errCnt + 1
+				Continue For
+			End Try
 
 			Dim cnt As Integer = 0
 

@@ -32,7 +32,7 @@ Public Class SelectDirectoryDialog
     ' unless the user answers No.
     If Tbx_Path.Text = "" OrElse
     IO.Directory.Exists(Tbx_Path.Text) OrElse
-    MsgBox("指定のディレクトリは存在しません。" & vbCrLf & "そのまま反映してよろしいでしょうか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "存在しないディレクトリパス") <> MsgBoxResult.No Then
+    MsgBox("指定のディレクトリは存在しません。" & vbCrLf & "そのまま反映してよろしいでしょうか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "存在しないディレクトリパス") <> MsgBoxResult.No Then
 
       DialogResult = DialogResult.OK
       Close()
