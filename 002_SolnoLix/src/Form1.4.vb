@@ -52,8 +52,7 @@ Partial Public Class Form1
     ''' <summary>選択されているセルデータを切り取る</summary>
     Private Sub SelectedCellDataCutting()
         'クリップボードへ内容をコピーする
-        ' With no cell selected (a header right-click clears the selection) there is nothing to copy.
-        If DataGridView1.SelectedCells.Count > 0 Then Clipboard.SetDataObject(DataGridView1.GetClipboardContent())
+        SelectedCellDataCopy()
         'セルデータ削除
         SelectedCellsDataDelete()
     End Sub

@@ -99,8 +99,8 @@ Partial Public Class Form1
 		Next
 
 		Dim DataGridNo As Integer = serachTargetList.Count
-		' With no usable row, auto-run is switched off and the error log is opened (off Windows by the
-		' desktop's opener) before returning -2.
+		' With no usable row, auto-run is switched off and the error log is opened before
+		' returning -2.
 		If DataGridNo = 0 Then
 			'実効可能な設定が無い場合
 			RadioButton_AutoRunOff_Check()
@@ -108,7 +108,7 @@ Partial Public Class Form1
 "処理可能な設定が無いため、停止しました。" & ControlChars.CrLf &
 "ErrLog.txtを確認し、適切な設定にしてください。", "エラー",
 MessageBoxButtons.OK, MessageBoxIcon.Error)
-			If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & Me.errLogFile.Replace("\", "/") & """") Else Process.Start(Me.errLogFile)
+			Button_ErrLog_Click(Me, EventArgs.Empty)
 
 			Return -2
 
