@@ -201,7 +201,7 @@ Public Class GridTests
 
                 form.DataGridView1.Focus()
                 Dim up As New KeyEventArgs(Keys.Z)
-                Raise(form, "DataGridView1_KeyUp", form, up)
+                Raise(form, "Form1_KeyUp", form, up)
                 Assert.Equal(form.ActiveControl Is form.DataGridView1, up.Handled)
                 Assert.False(form.DataGridView1.IsCurrentCellInEditMode)
                 form.Dispose()

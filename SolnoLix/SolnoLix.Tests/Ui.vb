@@ -111,7 +111,7 @@ Friend Module Ui
     ''' <summary>Presses a key on Form1, as its KeyDown (with KeyPreview) sees it.</summary>
     Function Key(form As Form1, keyData As Keys) As KeyEventArgs
         Dim e As New KeyEventArgs(keyData)
-        Raise(form, "DataGridView1_KeyDown", form, e)
+        Raise(form, "Form1_KeyDown", form, e)
         Return e
     End Function
 

@@ -5,8 +5,8 @@ Partial Public Class Form1
 
     'Windows フォーム デザイナで必要です。
 
-    ''' <summary>DataGridView1_KeyDown</summary>
-    Private Sub DataGridView1_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    ''' <summary>Form1_KeyDown</summary>
+    Private Sub Form1_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If RadioButton_AutoRunOn.Checked Then
             'キーイベント無しから自動実行の場合に処理をスキップするため
             Exit Sub
@@ -45,7 +45,7 @@ Partial Public Class Form1
     ''' Mono's grid starts a cell edit on the key-up of a letter too, Ctrl held or not, so the key-up of a
     ''' shortcut above would leave the cell in edit mode. On Windows no edit starts on a key-up.
     ''' </summary>
-    Private Sub DataGridView1_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+    Private Sub Form1_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         e.Handled = ActiveControl Is DataGridView1 AndAlso e.KeyCode >= Keys.A AndAlso e.KeyCode <= Keys.Z
     End Sub
 
@@ -72,13 +72,13 @@ Partial Public Class Form1
         Dim pasteRowCount As Integer
 
         Dim pasteText As String = Clipboard.GetText
-        Dim te As CommonStructure.CellIndex = SelectedCellTopLeft()
+        Dim topLeft As CommonStructure.CellIndex = SelectedCellTopLeft()
 
         '上書き貼り付け＋必要な行数だけ行を追加する
-        pasteRowCount = PasteProcess(pasteText, te)
+        pasteRowCount = PasteProcess(pasteText, topLeft)
         ' The paste has already been applied when it is recorded here, and redo repeats it through
         ' the PasteProcess delegate.
-        undoRedoManager.FirstDo(New PasteCommand(CommonStructure.CommandText.DataPaste, UndoData, pasteRowCount, pasteText, te, AddressOf PasteProcess, AddressOf SetModeCell, DataGridView1))
+        undoRedoManager.FirstDo(New PasteCommand(CommonStructure.CommandText.DataPaste, UndoData, pasteRowCount, pasteText, topLeft, AddressOf PasteProcess, AddressOf SetModeCell, DataGridView1))
     End Sub
 
     ''' <summary>貼り付け（上書き＋必要な行数だけ行を追加）</summary>
@@ -341,12 +341,10 @@ Partial Public Class Form1
             End If
 
             Dim UndoData() As Data = DataCommand.GetDataFromDgv(DataGridView1)
-            Dim st As Integer = 0
             ' The loop stops at rc - 2 to skip the placeholder. For example, RowCount 4 numbers
             ' rows 0 to 2 as 1, 2 and 3 in column 5.
             For r As Integer = 0 To rc - 2
                 DataGridView1(5, r).Value = r + 1
-                st += 1
             Next
             ' The before and after snapshots let undo and redo restore the whole grid.
             undoRedoManager.FirstDo(New CellDataChangeCommand(CommonStructure.CommandText.SortColRunningNo, UndoData, DataCommand.GetDataFromDgv(DataGridView1), DataGridView1, AddressOf SetModeCell))

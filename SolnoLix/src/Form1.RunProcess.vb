@@ -38,8 +38,8 @@ Partial Public Class Form1
 
 		Me.FormControlsEnable(False)
 
-		Dim searchList As New List(Of String)
-		Dim serachTargetList As New List(Of String)
+		Dim modeList As New List(Of String)
+		Dim findFileNameList As New List(Of String)
 		Dim searchDirList As New List(Of String)
 		Dim saveDirList As New List(Of String)
 		Dim findModeList As New List(Of String)
@@ -48,7 +48,6 @@ Partial Public Class Form1
 		' Stops at RowCount - 2, so the last grid row is never read.
 		For rowIndex As Integer = 0 To lastRow - 1 Step 1
 
-			Dim errStatus As String = ""
 			Dim fromDirExists As Boolean = Directory.Exists(DataGridView1.Item(2, rowIndex).Value)
 			Dim toDirExists As Boolean = False
 
@@ -62,8 +61,8 @@ Partial Public Class Form1
 			' Only rows with a pattern and existing folders are kept; the six lists stay
 			' index-aligned, so entry i in each belongs to the same row.
 			If CStr(DataGridView1.Item(1, rowIndex).Value) <> "" And toDirExists And fromDirExists Then
-				searchList.Add(DataGridView1.Item(0, rowIndex).Value)
-				serachTargetList.Add(DataGridView1.Item(1, rowIndex).Value)
+				modeList.Add(DataGridView1.Item(0, rowIndex).Value)
+				findFileNameList.Add(DataGridView1.Item(1, rowIndex).Value)
 				searchDirList.Add(DataGridView1.Item(2, rowIndex).Value)
 				saveDirList.Add(DataGridView1.Item(3, rowIndex).Value)
 				findModeList.Add(DataGridView1.Item(4, rowIndex).Value)
@@ -71,7 +70,7 @@ Partial Public Class Form1
 				dgvnumberList.Add(rowIndex + 1)
 			ElseIf CStr(DataGridView1.Item(1, rowIndex).Value) = "" Then
 				Dim dt As Date = DateTime.Now
-				Dim errMessage As String = CStr(dt) & " - 検索ファイル名不正(" & CStr(rowIndex + 1) & "行目)「検索ファイル名が指定されていません。」" & errStatus
+				Dim errMessage As String = CStr(dt) & " - 検索ファイル名不正(" & CStr(rowIndex + 1) & "行目)「検索ファイル名が指定されていません。」"
 				FileOpereation.TextWriter(Me.errLogFile, errMessage & ControlChars.CrLf,
 						   True, enc)
 
@@ -79,7 +78,7 @@ Partial Public Class Form1
 				Continue For
 			ElseIf Not fromDirExists Then
 				Dim dt As Date = DateTime.Now
-				Dim errMessage As String = CStr(dt) & " - 移動元フォルダ不正(" & CStr(rowIndex + 1) & "行目)「移動元フォルダが存在しません。」" & errStatus
+				Dim errMessage As String = CStr(dt) & " - 移動元フォルダ不正(" & CStr(rowIndex + 1) & "行目)「移動元フォルダが存在しません。」"
 				FileOpereation.TextWriter(Me.errLogFile, errMessage & ControlChars.CrLf,
 						   True, enc)
 
@@ -87,7 +86,7 @@ Partial Public Class Form1
 				Continue For
 			ElseIf Not toDirExists Then
 				Dim dt As Date = DateTime.Now
-				Dim errMessage As String = CStr(dt) & " - 移動先フォルダ不正(" & CStr(rowIndex + 1) & "行目)「移動先フォルダが存在しません。」" & errStatus
+				Dim errMessage As String = CStr(dt) & " - 移動先フォルダ不正(" & CStr(rowIndex + 1) & "行目)「移動先フォルダが存在しません。」"
 				FileOpereation.TextWriter(Me.errLogFile, errMessage & ControlChars.CrLf,
 						   True, enc)
 
@@ -98,10 +97,10 @@ Partial Public Class Form1
 
 		Next
 
-		Dim DataGridNo As Integer = serachTargetList.Count
+		Dim validRowCount As Integer = findFileNameList.Count
 		' With no usable row, auto-run is switched off and the error log is opened before
 		' returning -2.
-		If DataGridNo = 0 Then
+		If validRowCount = 0 Then
 			'実効可能な設定が無い場合
 			RadioButton_AutoRunOff_Check()
 			MessageBox.Show(
@@ -114,7 +113,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Error)
 
 		End If
 
-		For i As Integer = 0 To DataGridNo - 1
+		For i As Integer = 0 To validRowCount - 1
 
 			Dim fileEnum() As String
 
@@ -122,9 +121,9 @@ MessageBoxButtons.OK, MessageBoxIcon.Error)
 			' logged and counted as a failed file is, and the next row runs.
 			Try
 				If findModeList(i) = CommonStructure.FindType.Find Then
-					fileEnum = Directory.GetFiles(searchDirList(i), serachTargetList(i), SearchOption.AllDirectories)
+					fileEnum = Directory.GetFiles(searchDirList(i), findFileNameList(i), SearchOption.AllDirectories)
 				Else
-					fileEnum = Directory.GetFiles(searchDirList(i), serachTargetList(i), SearchOption.TopDirectoryOnly)
+					fileEnum = Directory.GetFiles(searchDirList(i), findFileNameList(i), SearchOption.TopDirectoryOnly)
 				End If
 			Catch ex As Exception
 				Dim errMessage As String = String.Format("{0} - 検索失敗({1}行目)「{2}」 ""{3}""",
@@ -151,14 +150,13 @@ MessageBoxButtons.OK, MessageBoxIcon.Error)
 				' The leading backslash joins the name to the folder, e.g. "C:\out" & "\report" &
 				' ".txt" gives "C:\out\report.txt"; a folder ending in "\" would give a doubled
 				' separator.
-				Dim fileName As String = "\" & Path.GetFileName(f)
 				Dim fileNameWOExt As String = "\" & Path.GetFileNameWithoutExtension(f)
 				Dim ext As String = Path.GetExtension(f)
-				Dim insertString As String = searchList(i)
+				Dim mode As String = modeList(i)
 
 				cnt += 1
 
-				Me.Label_RIMode.Text = String.Format("{0}行目処理中[{1}]", dgvnumberList(i), insertString)
+				Me.Label_RIMode.Text = String.Format("{0}行目処理中[{1}]", dgvnumberList(i), mode)
 				Me.Label_RIProgress.Text = String.Format("({0}/{1})", cnt, fileEnum.Count)
 				Me.Label_RIPath.Text = fullPath
 				Me.Panel_RunningInfo.Visible = True
@@ -166,7 +164,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Error)
 				Me.Panel_RunningInfo.BringToFront()
 				Me.Refresh()
 
-				If insertString = CommonStructure.ModeType.Move Then
+				If mode = CommonStructure.ModeType.Move Then
 
 					If Me.moDialog.CheckBox_MoveRenameOn.Checked Then
 						fileNameWOExt = FileRename(saveDirList(i), fileNameWOExt, ext)
@@ -196,7 +194,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Error)
 						errCnt = errCnt + 1
 					End If
 
-				ElseIf insertString = CommonStructure.ModeType.Copy Then
+				ElseIf mode = CommonStructure.ModeType.Copy Then
 
 					If Me.moDialog.CheckBox_CopyDayOn.Checked Then
 						' The timestamp is added before the rename step, so the rename sees the
@@ -233,7 +231,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Error)
 
 					End If
 
-				ElseIf insertString = CommonStructure.ModeType.Delete Then
+				ElseIf mode = CommonStructure.ModeType.Delete Then
 					Dim DeleteRunError As Boolean = False
 					Dim DeleteRunErrorDetails As String = ""
 					Await Task.Run(

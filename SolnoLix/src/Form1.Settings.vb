@@ -78,16 +78,16 @@ Partial Public Class Form1
                                      0,
                                      INI_FILE) > 0 Then
             'レコード件数が1件以上ある場合、前回読み込んだ設定を読込む。
-            Dim Val As Integer = FileIO.Ini.GetPrivateProfileInt(SaveItem_App.Section,
-                                                                 SaveItem_App.LoadData,
-                                                                 0,
-                                                                 INI_FILE)
+            Dim saveNumber As Integer = FileIO.Ini.GetPrivateProfileInt(SaveItem_App.Section,
+                                                                        SaveItem_App.LoadData,
+                                                                        0,
+                                                                        INI_FILE)
             ' DataLoad returns -1 on failure; record 0 is then loaded instead of the last used
             ' one.
-            If DataLoad(Val) = -1 Then
+            If DataLoad(saveNumber) = -1 Then
                 '前回読み込んでいたデータをINIファイルから読込に失敗した場合、データ番号を0にして読込処理を実行。
-                Val = 0
-                DataLoad(Val)
+                saveNumber = 0
+                DataLoad(saveNumber)
             End If
         End If
         ' The buttons follow the manager's state so they start out matching it.
@@ -248,19 +248,19 @@ Partial Public Class Form1
             Next
         End If
 
-        ' If no radio button is checked, aardmode keeps the enum's zero value.
-        Dim aardmode As AutoRunMode
+        ' If no radio button is checked, ardMode keeps the enum's zero value.
+        Dim ardMode As AutoRunMode
         If ard.RadioButton_EveryTime.Checked = True Then
-            aardmode = AutoRunMode.EveryTime
+            ardMode = AutoRunMode.EveryTime
         ElseIf ard.RadioButton_Once.Checked = True Then
-            aardmode = AutoRunMode.Once
+            ardMode = AutoRunMode.Once
         ElseIf ard.RadioButton_Week.Checked = True Then
-            aardmode = AutoRunMode.Week
+            ardMode = AutoRunMode.Week
         ElseIf ard.RadioButton_Month.Checked = True Then
-            aardmode = AutoRunMode.Month
+            ardMode = AutoRunMode.Month
         End If
         ' The mode is stored as its integer value.
-        FileIO.Ini.WritePrivateProfileString(Section, SaveItem.ARD_Mode, CStr(CInt(aardmode)), INI_FILE)
+        FileIO.Ini.WritePrivateProfileString(Section, SaveItem.ARD_Mode, CStr(CInt(ardMode)), INI_FILE)
         FileIO.Ini.WritePrivateProfileString(Section, SaveItem.ARD_Hour, CStr(ard.NumericUpDown_Hour.Value), INI_FILE)
         FileIO.Ini.WritePrivateProfileString(Section, SaveItem.ARD_Min, CStr(ard.NumericUpDown_Min.Value), INI_FILE)
         ' ToShortDateString follows the current culture, so the stored text changes with the
