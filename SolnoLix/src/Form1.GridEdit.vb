@@ -92,7 +92,7 @@ Partial Public Class Form1
         Dim colIndex As Integer   '貼り付け位置
         Dim AddRowCount As Integer      '追加行数
         ' Clipboard columns beyond index 5 are dropped rather than written.
-        Dim MaxCol As Integer = 5
+        Dim MaxCol As Integer = COLUMN_SORT
 
         ' This returns -1 and leaves the grid unchanged when nothing is selected.
         If DataGridView1.SelectedCells.Count <= 0 Then
@@ -125,13 +125,13 @@ Partial Public Class Form1
                 End If
                 If colIndex <= MaxCol AndAlso rowIndex <= (DataGridView1.Rows.Count - 1) Then
                     Select Case colIndex
-                        Case 0  'モード
+                        Case COLUMN_MODE  'モード
                             ' The mode column is always written through SetModeCell, never through
                             ' Value, both here and in the row move and undo commands.
                             SetModeCell(colIndex, rowIndex, itm)
                         ' Only text equal to FindType.NotFind or FindType.Find is written here,
                         ' and any other text leaves the cell as it was.
-                        Case 4  '件数
+                        Case COLUMN_SUBFIND
                             'ありえない文字列は無視
                             If itm = CommonStructure.FindType.NotFind OrElse
                                 itm = CommonStructure.FindType.Find Then
@@ -302,7 +302,7 @@ Partial Public Class Form1
 
         For Each c As DataGridViewCell In DataGridView1.Rows(row + upDown).Cells
             Dim colIndex As Integer = c.ColumnIndex
-            If colIndex = 0 Then  'モード
+            If colIndex = COLUMN_MODE Then  'モード
                 SetModeCell(c.ColumnIndex, c.RowIndex, CStr(srcRow.Cells(colIndex).Value))
             Else
                 c.Value = srcRow.Cells(colIndex).Value
@@ -344,7 +344,7 @@ Partial Public Class Form1
             ' The loop stops at rc - 2 to skip the placeholder. For example, RowCount 4 numbers
             ' rows 0 to 2 as 1, 2 and 3 in column 5.
             For r As Integer = 0 To rc - 2
-                DataGridView1(5, r).Value = r + 1
+                DataGridView1(COLUMN_SORT, r).Value = r + 1
             Next
             ' The before and after snapshots let undo and redo restore the whole grid.
             undoRedoManager.FirstDo(New CellDataChangeCommand(CommonStructure.CommandText.SortColRunningNo, UndoData, DataCommand.GetDataFromDgv(DataGridView1), DataGridView1, AddressOf SetModeCell))

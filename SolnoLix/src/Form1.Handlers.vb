@@ -49,12 +49,12 @@ Partial Public Class Form1
         End With
 
         DataGridView1.RowHeadersWidth = GetPrivateProfileInt(iniSection, SaveItem.CellWidth_Header, DataGridView1.RowHeadersWidth, INI_FILE)
-        DataGridView1.Columns(0).Width = GetPrivateProfileInt(iniSection, SaveItem.CellWidth_Mode, DataGridView1.Columns(0).Width, INI_FILE)
-        DataGridView1.Columns(1).Width = GetPrivateProfileInt(iniSection, SaveItem.CellWidth_Find, DataGridView1.Columns(1).Width, INI_FILE)
-        DataGridView1.Columns(2).Width = GetPrivateProfileInt(iniSection, SaveItem.CellWidth_Source, DataGridView1.Columns(2).Width, INI_FILE)
-        DataGridView1.Columns(3).Width = GetPrivateProfileInt(iniSection, SaveItem.CellWidth_Folder, DataGridView1.Columns(3).Width, INI_FILE)
-        DataGridView1.Columns(4).Width = GetPrivateProfileInt(iniSection, SaveItem.CellWidth_SubFind, DataGridView1.Columns(4).Width, INI_FILE)
-        DataGridView1.Columns(5).Width = GetPrivateProfileInt(iniSection, SaveItem.CellWidth_Sort, DataGridView1.Columns(5).Width, INI_FILE)
+        DataGridView1.Columns(COLUMN_MODE).Width = GetPrivateProfileInt(iniSection, SaveItem.CellWidth_Mode, DataGridView1.Columns(COLUMN_MODE).Width, INI_FILE)
+        DataGridView1.Columns(COLUMN_FIND).Width = GetPrivateProfileInt(iniSection, SaveItem.CellWidth_Find, DataGridView1.Columns(COLUMN_FIND).Width, INI_FILE)
+        DataGridView1.Columns(COLUMN_SOURCE).Width = GetPrivateProfileInt(iniSection, SaveItem.CellWidth_Source, DataGridView1.Columns(COLUMN_SOURCE).Width, INI_FILE)
+        DataGridView1.Columns(COLUMN_DESTINATION).Width = GetPrivateProfileInt(iniSection, SaveItem.CellWidth_Folder, DataGridView1.Columns(COLUMN_DESTINATION).Width, INI_FILE)
+        DataGridView1.Columns(COLUMN_SUBFIND).Width = GetPrivateProfileInt(iniSection, SaveItem.CellWidth_SubFind, DataGridView1.Columns(COLUMN_SUBFIND).Width, INI_FILE)
+        DataGridView1.Columns(COLUMN_SORT).Width = GetPrivateProfileInt(iniSection, SaveItem.CellWidth_Sort, DataGridView1.Columns(COLUMN_SORT).Width, INI_FILE)
 
         DataGridView1.Rows.Clear()
         Dim rowCount As Int32 = GetPrivateProfileInt(iniSection, SaveItem.RowCount, 0, INI_FILE)
@@ -64,12 +64,12 @@ Partial Public Class Form1
             DataGridView1.Rows.Add(rowCount)
             For i As Int32 = 0 To rowCount - 1
                 Dim mode As String = GetPrivateProfileStringSs(iniSection, SaveItem.Mode & i, INI_FILE, ModeType.Move)
-                SetModeCell(0, i, mode)
-                DataGridView1.Item(1, i).Value = GetPrivateProfileStringSs(iniSection, SaveItem.FindFileName & i, INI_FILE, "")
-                DataGridView1.Item(2, i).Value = GetPrivateProfileStringSs(iniSection, SaveItem.SourceFolder & i, INI_FILE, "")
-                DataGridView1.Item(3, i).Value = GetPrivateProfileStringSs(iniSection, SaveItem.MoveFolder & i, INI_FILE, "")
-                DataGridView1.Item(4, i).Value = GetPrivateProfileStringSs(iniSection, SaveItem.SubFolder & i, INI_FILE, FindType.NotFind)
-                DataGridView1.Item(5, i).Value = GetPrivateProfileStringSs(iniSection, SaveItem.Sort & i, INI_FILE, "")
+                SetModeCell(COLUMN_MODE, i, mode)
+                DataGridView1.Item(COLUMN_FIND, i).Value = GetPrivateProfileStringSs(iniSection, SaveItem.FindFileName & i, INI_FILE, "")
+                DataGridView1.Item(COLUMN_SOURCE, i).Value = GetPrivateProfileStringSs(iniSection, SaveItem.SourceFolder & i, INI_FILE, "")
+                DataGridView1.Item(COLUMN_DESTINATION, i).Value = GetPrivateProfileStringSs(iniSection, SaveItem.MoveFolder & i, INI_FILE, "")
+                DataGridView1.Item(COLUMN_SUBFIND, i).Value = GetPrivateProfileStringSs(iniSection, SaveItem.SubFolder & i, INI_FILE, FindType.NotFind)
+                DataGridView1.Item(COLUMN_SORT, i).Value = GetPrivateProfileStringSs(iniSection, SaveItem.Sort & i, INI_FILE, "")
             Next
         End If
 
@@ -86,13 +86,13 @@ Partial Public Class Form1
             ' The value maps 0 to once, 1 to interval, 2 to weekly and 3 to monthly. Any other
             ' value leaves the current choice unchanged.
             Select Case GetPrivateProfileInt(iniSection, SaveItem.ARD_Mode, 0, INI_FILE)
-                Case 0
+                Case AutoRunMode.Once
                     .RadioButton_Once.Checked = True
-                Case 1
+                Case AutoRunMode.EveryTime
                     .RadioButton_EveryTime.Checked = True
-                Case 2
+                Case AutoRunMode.Week
                     .RadioButton_Week.Checked = True
-                Case 3
+                Case AutoRunMode.Month
                     .RadioButton_Month.Checked = True
             End Select
             ' NumericUpDown.Value throws if the stored value is outside the control's Minimum and
@@ -171,20 +171,20 @@ Partial Public Class Form1
 
 #Region "対象ファイル名、移動元、移動先"
     Private Sub DataGridView1_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
-        If e.ColumnIndex = 0 And -1 < e.RowIndex Then
+        If e.ColumnIndex = COLUMN_MODE And -1 < e.RowIndex Then
             ' The grid is captured before the change for undo and after it for redo. SetModeCell
             ' is passed along so that restoring also restores the mode colors.
             Dim undoData As Data() = DataCommand.GetDataFromDgv(DataGridView1)
 
             ' Clicking cycles the mode Move, Copy, Delete, Move. An unrecognised value stays as it
             ' is, but an undo entry is still recorded.
-            Select Case CStr(DataGridView1.Item(0, e.RowIndex).Value)
+            Select Case CStr(DataGridView1.Item(COLUMN_MODE, e.RowIndex).Value)
                 Case ModeType.Move
-                    SetModeCell(0, e.RowIndex, ModeType.Copy)
+                    SetModeCell(COLUMN_MODE, e.RowIndex, ModeType.Copy)
                 Case ModeType.Copy
-                    SetModeCell(0, e.RowIndex, ModeType.Delete)
+                    SetModeCell(COLUMN_MODE, e.RowIndex, ModeType.Delete)
                 Case ModeType.Delete
-                    SetModeCell(0, e.RowIndex, ModeType.Move)
+                    SetModeCell(COLUMN_MODE, e.RowIndex, ModeType.Move)
             End Select
 
             undoRedoManager.FirstDo(New CellDataChangeCommand(CommandText.CellDataEdit, _
@@ -194,15 +194,15 @@ Partial Public Class Form1
                                                               AddressOf SetModeCell))
 
 
-        ElseIf e.ColumnIndex = 2 And -1 < e.RowIndex Then
+        ElseIf e.ColumnIndex = COLUMN_SOURCE And -1 < e.RowIndex Then
             Dim sdd As SelectDirectoryDialog = New SelectDirectoryDialog("移動元フォルダの指定", _
                                                                          fbd, _
-                                                                         CStr(DataGridView1.Item(2, e.RowIndex).Value))
+                                                                         CStr(DataGridView1.Item(COLUMN_SOURCE, e.RowIndex).Value))
 
             ' The snapshot is taken only on OK, so a cancelled dialog adds no undo entry.
             If sdd.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 Dim undoData As Data() = DataCommand.GetDataFromDgv(DataGridView1)
-                DataGridView1.Item(2, e.RowIndex).Value = sdd.Tbx_Path.Text
+                DataGridView1.Item(COLUMN_SOURCE, e.RowIndex).Value = sdd.Tbx_Path.Text
                 undoRedoManager.FirstDo(New CellDataChangeCommand(CommandText.CellDataEdit, _
                                                                   undoData, _
                                                                   DataCommand.GetDataFromDgv(DataGridView1), _
@@ -212,14 +212,14 @@ Partial Public Class Form1
             ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
             sdd.Dispose()
 
-        ElseIf e.ColumnIndex = 3 And -1 < e.RowIndex Then
+        ElseIf e.ColumnIndex = COLUMN_DESTINATION And -1 < e.RowIndex Then
             Dim sdd As SelectDirectoryDialog = New SelectDirectoryDialog("移動先フォルダの指定", _
                                                                          fbd2, _
-                                                                         CStr(DataGridView1.Item(3, e.RowIndex).Value))
+                                                                         CStr(DataGridView1.Item(COLUMN_DESTINATION, e.RowIndex).Value))
 
             If sdd.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 Dim undoData As Data() = DataCommand.GetDataFromDgv(DataGridView1)
-                DataGridView1.Item(3, e.RowIndex).Value = sdd.Tbx_Path.Text
+                DataGridView1.Item(COLUMN_DESTINATION, e.RowIndex).Value = sdd.Tbx_Path.Text
                 undoRedoManager.FirstDo(New CellDataChangeCommand(CommandText.CellDataEdit, _
                                                                   undoData, _
                                                                   DataCommand.GetDataFromDgv(DataGridView1), _
@@ -228,13 +228,13 @@ Partial Public Class Form1
             End If
             sdd.Dispose()
 
-        ElseIf e.ColumnIndex = 4 And -1 < e.RowIndex Then
+        ElseIf e.ColumnIndex = COLUMN_SUBFIND And -1 < e.RowIndex Then
             Dim undoData As Data() = DataCommand.GetDataFromDgv(DataGridView1)
             ' Any value other than Find becomes Find.
-            If CStr(DataGridView1.Item(4, e.RowIndex).Value) = FindType.Find Then
-                DataGridView1.Item(4, e.RowIndex).Value = FindType.NotFind
+            If CStr(DataGridView1.Item(COLUMN_SUBFIND, e.RowIndex).Value) = FindType.Find Then
+                DataGridView1.Item(COLUMN_SUBFIND, e.RowIndex).Value = FindType.NotFind
             Else
-                DataGridView1.Item(4, e.RowIndex).Value = FindType.Find
+                DataGridView1.Item(COLUMN_SUBFIND, e.RowIndex).Value = FindType.Find
             End If
 
             undoRedoManager.FirstDo(New CellDataChangeCommand(CommandText.CellDataEdit, _
@@ -361,25 +361,25 @@ Partial Public Class Form1
             '行ヘッダにコンテキストメニューの設定
             DataGridView1.Rows(r).HeaderCell.ContextMenuStrip = ContextMenuStrip_Row
             '移動モードにコンテキストメニューの設定
-            DataGridView1.Item(0, r).ContextMenuStrip = ContextMenuStrip_Cell
+            DataGridView1.Item(COLUMN_MODE, r).ContextMenuStrip = ContextMenuStrip_Cell
             '対象ファイル名にコンテキストメニューの設定
-            DataGridView1.Item(1, r).ContextMenuStrip = ContextMenuStrip_Cell
+            DataGridView1.Item(COLUMN_FIND, r).ContextMenuStrip = ContextMenuStrip_Cell
             '移動元フォルダにコンテキストメニューの設定
-            DataGridView1.Item(2, r).ContextMenuStrip = ContextMenuStrip_Cell
+            DataGridView1.Item(COLUMN_SOURCE, r).ContextMenuStrip = ContextMenuStrip_Cell
             '移動先フォルダにコンテキストメニューの設定
-            DataGridView1.Item(3, r).ContextMenuStrip = ContextMenuStrip_Cell
+            DataGridView1.Item(COLUMN_DESTINATION, r).ContextMenuStrip = ContextMenuStrip_Cell
             '下位検索にコンテキストメニューの設定
-            DataGridView1.Item(4, r).ContextMenuStrip = ContextMenuStrip_Cell
+            DataGridView1.Item(COLUMN_SUBFIND, r).ContextMenuStrip = ContextMenuStrip_Cell
             'ソートにコンテキストメニューの設定
-            DataGridView1.Item(5, r).ContextMenuStrip = ContextMenuStrip_CellSort
+            DataGridView1.Item(COLUMN_SORT, r).ContextMenuStrip = ContextMenuStrip_CellSort
 
             '移動モード初期設定
-            If DataGridView1.Item(0, r).Value Is Nothing Then
-                SetModeCell(0, r, ModeType.Move)
+            If DataGridView1.Item(COLUMN_MODE, r).Value Is Nothing Then
+                SetModeCell(COLUMN_MODE, r, ModeType.Move)
             End If
 
-            If DataGridView1.Item(4, r).Value Is Nothing Then
-                DataGridView1.Item(4, r).Value = FindType.NotFind
+            If DataGridView1.Item(COLUMN_SUBFIND, r).Value Is Nothing Then
+                DataGridView1.Item(COLUMN_SUBFIND, r).Value = FindType.NotFind
             End If
         Next
     End Sub
@@ -604,7 +604,7 @@ Partial Public Class Form1
                 ' The mode column and the find column are toggles that must always hold one of
                 ' their values, so they are not cleared. Header cells, which have a negative
                 ' index, are skipped.
-                If .ColumnIndex <> 0 And .ColumnIndex <> 4 _
+                If .ColumnIndex <> COLUMN_MODE And .ColumnIndex <> COLUMN_SUBFIND _
                  And .ColumnIndex >= 0 _
                  And .RowIndex >= 0 Then
                     DataGridView1.Item(.ColumnIndex, .RowIndex).Value = Nothing

@@ -48,27 +48,27 @@ Partial Public Class Form1
 		' Stops at RowCount - 2, so the last grid row is never read.
 		For rowIndex As Integer = 0 To lastRow - 1 Step 1
 
-			Dim fromDirExists As Boolean = Directory.Exists(DataGridView1.Item(2, rowIndex).Value)
+			Dim fromDirExists As Boolean = Directory.Exists(DataGridView1.Item(COLUMN_SOURCE, rowIndex).Value)
 			Dim toDirExists As Boolean = False
 
 			' Delete writes nowhere, so its destination folder is not checked.
-			If CStr(DataGridView1.Item(0, rowIndex).Value) = CommonStructure.ModeType.Delete Then
+			If CStr(DataGridView1.Item(COLUMN_MODE, rowIndex).Value) = CommonStructure.ModeType.Delete Then
 				toDirExists = True
 			Else
-				toDirExists = Directory.Exists(DataGridView1.Item(3, rowIndex).Value)
+				toDirExists = Directory.Exists(DataGridView1.Item(COLUMN_DESTINATION, rowIndex).Value)
 			End If
 
 			' Only rows with a pattern and existing folders are kept; the six lists stay
 			' index-aligned, so entry i in each belongs to the same row.
-			If CStr(DataGridView1.Item(1, rowIndex).Value) <> "" And toDirExists And fromDirExists Then
-				modeList.Add(DataGridView1.Item(0, rowIndex).Value)
-				findFileNameList.Add(DataGridView1.Item(1, rowIndex).Value)
-				searchDirList.Add(DataGridView1.Item(2, rowIndex).Value)
-				saveDirList.Add(DataGridView1.Item(3, rowIndex).Value)
-				findModeList.Add(DataGridView1.Item(4, rowIndex).Value)
+			If CStr(DataGridView1.Item(COLUMN_FIND, rowIndex).Value) <> "" And toDirExists And fromDirExists Then
+				modeList.Add(DataGridView1.Item(COLUMN_MODE, rowIndex).Value)
+				findFileNameList.Add(DataGridView1.Item(COLUMN_FIND, rowIndex).Value)
+				searchDirList.Add(DataGridView1.Item(COLUMN_SOURCE, rowIndex).Value)
+				saveDirList.Add(DataGridView1.Item(COLUMN_DESTINATION, rowIndex).Value)
+				findModeList.Add(DataGridView1.Item(COLUMN_SUBFIND, rowIndex).Value)
 				' One-based row number, used only in progress text and log messages.
 				dgvnumberList.Add(rowIndex + 1)
-			ElseIf CStr(DataGridView1.Item(1, rowIndex).Value) = "" Then
+			ElseIf CStr(DataGridView1.Item(COLUMN_FIND, rowIndex).Value) = "" Then
 				Dim dt As Date = DateTime.Now
 				Dim errMessage As String = CStr(dt) & " - 検索ファイル名不正(" & CStr(rowIndex + 1) & "行目)「検索ファイル名が指定されていません。」"
 				FileOpereation.TextWriter(Me.errLogFile, errMessage & ControlChars.CrLf,

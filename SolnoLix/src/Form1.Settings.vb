@@ -30,29 +30,29 @@ Partial Public Class Form1
         End With
         ard.DateTimePicker.Value = DateTime.Now.Date
         '1行目の1セルを初期化。
-        DataGridView1.Columns(0).ReadOnly = True
+        DataGridView1.Columns(COLUMN_MODE).ReadOnly = True
         ' Column 0 holds the mode, and columns 2 to 4 can only be changed by code, not typed into.
-        SetModeCell(0, 0, CommonStructure.ModeType.Move)
-        DataGridView1.Columns(2).ReadOnly = True
-        DataGridView1.Columns(3).ReadOnly = True
-        DataGridView1.Columns(4).ReadOnly = True
+        SetModeCell(COLUMN_MODE, 0, CommonStructure.ModeType.Move)
+        DataGridView1.Columns(COLUMN_SOURCE).ReadOnly = True
+        DataGridView1.Columns(COLUMN_DESTINATION).ReadOnly = True
+        DataGridView1.Columns(COLUMN_SUBFIND).ReadOnly = True
         ' Column 4 of the first row starts as NotFind.
-        DataGridView1.Item(4, 0).Value = CommonStructure.FindType.NotFind
+        DataGridView1.Item(COLUMN_SUBFIND, 0).Value = CommonStructure.FindType.NotFind
 
         'DataGridView1のHeaderCellにContextMenuStripを設定。
-        DataGridView1.Columns(0).HeaderCell.ContextMenuStrip = ContextMenuStrip_Col
-        DataGridView1.Columns(1).HeaderCell.ContextMenuStrip = ContextMenuStrip_Col
-        DataGridView1.Columns(2).HeaderCell.ContextMenuStrip = ContextMenuStrip_Col
-        DataGridView1.Columns(3).HeaderCell.ContextMenuStrip = ContextMenuStrip_Col
-        DataGridView1.Columns(4).HeaderCell.ContextMenuStrip = ContextMenuStrip_Col
-        DataGridView1.Columns(5).HeaderCell.ContextMenuStrip = ContextMenuStrip_ColSort
+        DataGridView1.Columns(COLUMN_MODE).HeaderCell.ContextMenuStrip = ContextMenuStrip_Col
+        DataGridView1.Columns(COLUMN_FIND).HeaderCell.ContextMenuStrip = ContextMenuStrip_Col
+        DataGridView1.Columns(COLUMN_SOURCE).HeaderCell.ContextMenuStrip = ContextMenuStrip_Col
+        DataGridView1.Columns(COLUMN_DESTINATION).HeaderCell.ContextMenuStrip = ContextMenuStrip_Col
+        DataGridView1.Columns(COLUMN_SUBFIND).HeaderCell.ContextMenuStrip = ContextMenuStrip_Col
+        DataGridView1.Columns(COLUMN_SORT).HeaderCell.ContextMenuStrip = ContextMenuStrip_ColSort
         ' Cell menus are attached to row 0 only.
-        DataGridView1.Item(0, 0).ContextMenuStrip = ContextMenuStrip_Cell
-        DataGridView1.Item(1, 0).ContextMenuStrip = ContextMenuStrip_Cell
-        DataGridView1.Item(2, 0).ContextMenuStrip = ContextMenuStrip_Cell
-        DataGridView1.Item(3, 0).ContextMenuStrip = ContextMenuStrip_Cell
-        DataGridView1.Item(4, 0).ContextMenuStrip = ContextMenuStrip_Cell
-        DataGridView1.Item(5, 0).ContextMenuStrip = ContextMenuStrip_CellSort
+        DataGridView1.Item(COLUMN_MODE, 0).ContextMenuStrip = ContextMenuStrip_Cell
+        DataGridView1.Item(COLUMN_FIND, 0).ContextMenuStrip = ContextMenuStrip_Cell
+        DataGridView1.Item(COLUMN_SOURCE, 0).ContextMenuStrip = ContextMenuStrip_Cell
+        DataGridView1.Item(COLUMN_DESTINATION, 0).ContextMenuStrip = ContextMenuStrip_Cell
+        DataGridView1.Item(COLUMN_SUBFIND, 0).ContextMenuStrip = ContextMenuStrip_Cell
+        DataGridView1.Item(COLUMN_SORT, 0).ContextMenuStrip = ContextMenuStrip_CellSort
 
         DataGridView1.AllowUserToDeleteRows = False
         If System.IO.File.Exists(errLogFile) = False Then
@@ -238,12 +238,12 @@ Partial Public Class Form1
             For Num As Integer = 0 To RowCount - 1
                 With DataGridView1
                     ' Keys are the item name plus the row index, one set per row.
-                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.Mode & CStr(Num), CStr(.Item(0, Num).Value), INI_FILE)
-                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.FindFileName & CStr(Num), CStr(.Item(1, Num).Value), INI_FILE)
-                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.SourceFolder & CStr(Num), CStr(.Item(2, Num).Value), INI_FILE)
-                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.MoveFolder & CStr(Num), CStr(.Item(3, Num).Value), INI_FILE)
-                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.SubFolder & CStr(Num), CStr(.Item(4, Num).Value), INI_FILE)
-                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.Sort & CStr(Num), CStr(.Item(5, Num).Value), INI_FILE)
+                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.Mode & CStr(Num), CStr(.Item(COLUMN_MODE, Num).Value), INI_FILE)
+                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.FindFileName & CStr(Num), CStr(.Item(COLUMN_FIND, Num).Value), INI_FILE)
+                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.SourceFolder & CStr(Num), CStr(.Item(COLUMN_SOURCE, Num).Value), INI_FILE)
+                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.MoveFolder & CStr(Num), CStr(.Item(COLUMN_DESTINATION, Num).Value), INI_FILE)
+                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.SubFolder & CStr(Num), CStr(.Item(COLUMN_SUBFIND, Num).Value), INI_FILE)
+                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.Sort & CStr(Num), CStr(.Item(COLUMN_SORT, Num).Value), INI_FILE)
                 End With
             Next
         End If
@@ -286,12 +286,12 @@ Partial Public Class Form1
         FileIO.Ini.WritePrivateProfileString(Section, SaveItem.MOD_CellWidth_Auto, CStr(moDialog.RadioButton_CellWidthAuto.Checked), INI_FILE)
 
         FileIO.Ini.WritePrivateProfileString(Section, SaveItem.CellWidth_Header, CStr(DataGridView1.RowHeadersWidth), INI_FILE)
-        FileIO.Ini.WritePrivateProfileString(Section, SaveItem.CellWidth_Mode, CStr(DataGridView1.Columns(0).Width), INI_FILE)
-        FileIO.Ini.WritePrivateProfileString(Section, SaveItem.CellWidth_Find, CStr(DataGridView1.Columns(1).Width), INI_FILE)
-        FileIO.Ini.WritePrivateProfileString(Section, SaveItem.CellWidth_Source, CStr(DataGridView1.Columns(2).Width), INI_FILE)
-        FileIO.Ini.WritePrivateProfileString(Section, SaveItem.CellWidth_Folder, CStr(DataGridView1.Columns(3).Width), INI_FILE)
-        FileIO.Ini.WritePrivateProfileString(Section, SaveItem.CellWidth_SubFind, CStr(DataGridView1.Columns(4).Width), INI_FILE)
-        FileIO.Ini.WritePrivateProfileString(Section, SaveItem.CellWidth_Sort, CStr(DataGridView1.Columns(5).Width), INI_FILE)
+        FileIO.Ini.WritePrivateProfileString(Section, SaveItem.CellWidth_Mode, CStr(DataGridView1.Columns(COLUMN_MODE).Width), INI_FILE)
+        FileIO.Ini.WritePrivateProfileString(Section, SaveItem.CellWidth_Find, CStr(DataGridView1.Columns(COLUMN_FIND).Width), INI_FILE)
+        FileIO.Ini.WritePrivateProfileString(Section, SaveItem.CellWidth_Source, CStr(DataGridView1.Columns(COLUMN_SOURCE).Width), INI_FILE)
+        FileIO.Ini.WritePrivateProfileString(Section, SaveItem.CellWidth_Folder, CStr(DataGridView1.Columns(COLUMN_DESTINATION).Width), INI_FILE)
+        FileIO.Ini.WritePrivateProfileString(Section, SaveItem.CellWidth_SubFind, CStr(DataGridView1.Columns(COLUMN_SUBFIND).Width), INI_FILE)
+        FileIO.Ini.WritePrivateProfileString(Section, SaveItem.CellWidth_Sort, CStr(DataGridView1.Columns(COLUMN_SORT).Width), INI_FILE)
 
         Select Case SaveType
             Case SaveType.NewFile

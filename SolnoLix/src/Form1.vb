@@ -43,7 +43,7 @@ Partial Public Class Form1
     Public Const COLUMN_MODE As Integer = 0
     Public Const COLUMN_FIND As Integer = 1
     Public Const COLUMN_SOURCE As Integer = 2
-    Public Const COLUMN_FOLDER As Integer = 3
+    Public Const COLUMN_DESTINATION As Integer = 3
     Public Const COLUMN_SUBFIND As Integer = 4
     Public Const COLUMN_SORT As Integer = 5
     ''' <summary>

@@ -34,22 +34,20 @@ Public Class MoveOptionDialog
     '色をForm1に設定する
     Private Sub Form1ModeColorSet()
         For i = 0 To f.DataGridView1.RowCount - 1
-            Dim cellVal = f.DataGridView1(0, i).Value
-            Dim cellCol = 0
-            Dim cellRow = i
+            Dim cellVal = f.DataGridView1(Form1.COLUMN_MODE, i).Value
 
             ' Only column 0 cells holding exactly 移動, コピー or 削除 are recoloured; other rows keep
             ' their style.
             If cellVal = "移動" Then
-                f.DataGridView1(cellCol, cellRow).Style.BackColor = MoveColor.BackColor
+                f.DataGridView1(Form1.COLUMN_MODE, i).Style.BackColor = MoveColor.BackColor
                 ' Setting the selection colour too keeps a selected row showing its mode colour.
-                f.DataGridView1(cellCol, cellRow).Style.SelectionBackColor = MoveColor.BackColor
+                f.DataGridView1(Form1.COLUMN_MODE, i).Style.SelectionBackColor = MoveColor.BackColor
             ElseIf cellVal = "コピー" Then
-                f.DataGridView1(cellCol, cellRow).Style.BackColor = CopyColor.BackColor
-                f.DataGridView1(cellCol, cellRow).Style.SelectionBackColor = CopyColor.BackColor
+                f.DataGridView1(Form1.COLUMN_MODE, i).Style.BackColor = CopyColor.BackColor
+                f.DataGridView1(Form1.COLUMN_MODE, i).Style.SelectionBackColor = CopyColor.BackColor
             ElseIf cellVal = "削除" Then
-                f.DataGridView1(cellCol, cellRow).Style.BackColor = DeleteColor.BackColor
-                f.DataGridView1(cellCol, cellRow).Style.SelectionBackColor = DeleteColor.BackColor
+                f.DataGridView1(Form1.COLUMN_MODE, i).Style.BackColor = DeleteColor.BackColor
+                f.DataGridView1(Form1.COLUMN_MODE, i).Style.SelectionBackColor = DeleteColor.BackColor
             End If
         Next i
     End Sub

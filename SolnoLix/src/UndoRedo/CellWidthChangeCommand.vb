@@ -47,7 +47,7 @@ Namespace UndoRedo
         Public Shared Function GetCellWidthFromDgv(dgv As DataGridView) As CellWidthStructure
             ' Columns are read by index 0 to 5, so the grid needs at least six columns in this
             ' order, or this throws.
-            Return New CellWidthStructure(dgv.RowHeadersWidth, dgv.Columns(0).Width, dgv.Columns(1).Width, dgv.Columns(2).Width, dgv.Columns(3).Width, dgv.Columns(4).Width, dgv.Columns(5).Width)
+            Return New CellWidthStructure(dgv.RowHeadersWidth, dgv.Columns(Form1.COLUMN_MODE).Width, dgv.Columns(Form1.COLUMN_FIND).Width, dgv.Columns(Form1.COLUMN_SOURCE).Width, dgv.Columns(Form1.COLUMN_DESTINATION).Width, dgv.Columns(Form1.COLUMN_SUBFIND).Width, dgv.Columns(Form1.COLUMN_SORT).Width)
         End Function
 
         ''' <summary>
@@ -58,12 +58,12 @@ Namespace UndoRedo
             dgv.RowHeadersWidth = cellWidth.Header
             ' This index-to-field mapping must match GetCellWidthFromDgv, or undo restores widths
             ' to the wrong columns.
-            dgv.Columns(0).Width = cellWidth.Mode
-            dgv.Columns(1).Width = cellWidth.FindFileName
-            dgv.Columns(2).Width = cellWidth.SourceFolder
-            dgv.Columns(3).Width = cellWidth.MoveFolder
-            dgv.Columns(4).Width = cellWidth.SubFolder
-            dgv.Columns(5).Width = cellWidth.Sort
+            dgv.Columns(Form1.COLUMN_MODE).Width = cellWidth.Mode
+            dgv.Columns(Form1.COLUMN_FIND).Width = cellWidth.FindFileName
+            dgv.Columns(Form1.COLUMN_SOURCE).Width = cellWidth.SourceFolder
+            dgv.Columns(Form1.COLUMN_DESTINATION).Width = cellWidth.MoveFolder
+            dgv.Columns(Form1.COLUMN_SUBFIND).Width = cellWidth.SubFolder
+            dgv.Columns(Form1.COLUMN_SORT).Width = cellWidth.Sort
         End Sub
 
     End Class

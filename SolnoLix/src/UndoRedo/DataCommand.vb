@@ -14,12 +14,12 @@ Public MustInherit Class DataCommand
     Dim rowData(dgv.RowCount - 1) As Data
     For row As Integer = 0 To rowData.Count - 1
       rowData(row) = New Data(
-        dgv(0, row).Value,
-        dgv(1, row).Value,
-        dgv(2, row).Value,
-        dgv(3, row).Value,
-        dgv(4, row).Value,
-        dgv(5, row).Value
+        dgv(Form1.COLUMN_MODE, row).Value,
+        dgv(Form1.COLUMN_FIND, row).Value,
+        dgv(Form1.COLUMN_SOURCE, row).Value,
+        dgv(Form1.COLUMN_DESTINATION, row).Value,
+        dgv(Form1.COLUMN_SUBFIND, row).Value,
+        dgv(Form1.COLUMN_SORT, row).Value
         )
     Next
     Return rowData
@@ -31,12 +31,12 @@ Public MustInherit Class DataCommand
   ''' </summary>
   Protected Sub SetDataToDgv(dgv As DataGridView, data() As Data)
     For row As Integer = 0 To data.Count - 1
-      SetModeCell.Invoke(0, row, data(row).Mode)
-      dgv(1, row).Value = data(row).FindFileName
-      dgv(2, row).Value = data(row).SourceFolder
-      dgv(3, row).Value = data(row).MoveFolder
-      dgv(4, row).Value = data(row).SubFolder
-      dgv(5, row).Value = data(row).Sort
+      SetModeCell.Invoke(Form1.COLUMN_MODE, row, data(row).Mode)
+      dgv(Form1.COLUMN_FIND, row).Value = data(row).FindFileName
+      dgv(Form1.COLUMN_SOURCE, row).Value = data(row).SourceFolder
+      dgv(Form1.COLUMN_DESTINATION, row).Value = data(row).MoveFolder
+      dgv(Form1.COLUMN_SUBFIND, row).Value = data(row).SubFolder
+      dgv(Form1.COLUMN_SORT, row).Value = data(row).Sort
     Next
   End Sub
 End Class
