@@ -38,7 +38,7 @@ namespace MivoZa.Tests
         }
 
         [Fact]
-        public void L2_TextWriterAppendsOrOverwritesInTheEncoding_FileCreateReturnsTheErrorText()
+        public void TextWriterAppendsOrOverwritesInTheEncoding_FileCreateReturnsTheErrorText()
         {
             string path = Path.Combine(dir, "log.txt");
             Encoding sjis = Encoding.GetEncoding("shift_jis");
@@ -53,7 +53,7 @@ namespace MivoZa.Tests
         }
 
         [Fact]
-        public void L3_AFileHeldWithoutSharingCannotBeOpenedForWriting_UntilClosed()
+        public void AFileHeldWithoutSharingCannotBeOpenedForWriting_UntilClosed()
         {
             string path = Path.Combine(dir, "held.txt");
             File.WriteAllText(path, "held");
@@ -69,7 +69,7 @@ namespace MivoZa.Tests
         }
 
         [Fact]
-        public void L4_LenBCountsShiftJisBytes_StringToBoolReadsTrueOrFalseInAnyCase()
+        public void LenBCountsShiftJisBytes_StringToBoolReadsTrueOrFalseInAnyCase()
         {
             Assert.Equal(3, Auxiliary.LenB("abc"));
             Assert.Equal(6, Auxiliary.LenB("あいう"));
@@ -80,7 +80,7 @@ namespace MivoZa.Tests
         }
 
         [Fact]
-        public void L5_GetTextGivesTheAttributeTextTheNameOrTheJoinedFlags()
+        public void GetTextGivesTheAttributeTextTheNameOrTheJoinedFlags()
         {
             Assert.Equal("読む", EnumExtension.EnumExtension.GetText(Access.Read));
             Assert.Equal("Execute", EnumExtension.EnumExtension.GetText(Access.Execute));
@@ -90,7 +90,7 @@ namespace MivoZa.Tests
         }
 
         [Fact]
-        public void L6_ComboBoxItemShowsItsName()
+        public void ComboBoxItemShowsItsName()
         {
             var item = new ComboBoxItem<int>(42, "答え");
             Assert.Equal("答え", item.ToString());
@@ -98,14 +98,14 @@ namespace MivoZa.Tests
         }
 
         [Fact]
-        public void L7_RunCommandReturnsTheOutputOfACommandThroughComSpec()
+        public void RunCommandReturnsTheOutputOfACommandThroughComSpec()
         {
             Assert.Equal("hello world\n", DOS.RunCommand("/C echo hello world"));
             Assert.Equal("ABC\n", DOS.RunCommand("/c echo abc | tr a-z A-Z"));
         }
 
         [Fact]
-        public void L8_GetDirectorySizeCountsTheSubfolders()
+        public void GetDirectorySizeCountsTheSubfolders()
         {
             File.WriteAllBytes(Path.Combine(dir, "a"), new byte[10]);
             Directory.CreateDirectory(Path.Combine(dir, "sub", "deeper"));
@@ -115,7 +115,7 @@ namespace MivoZa.Tests
         }
 
         [Fact]
-        public void L9_DegreeTo360WrapsNegativeAndLargeAngles()
+        public void DegreeTo360WrapsNegativeAndLargeAngles()
         {
             Assert.Equal(270f, SsMath.DegreeTo360(-90f));
             Assert.Equal(90f, SsMath.DegreeTo360(450f));
@@ -124,7 +124,7 @@ namespace MivoZa.Tests
         }
 
         [Fact]
-        public void L10_DrawImgRunsThroughGdi32AndLeavesTheCallersBitmap_RgbPacksRedFirst()
+        public void DrawImgRunsThroughGdi32AndLeavesTheCallersBitmap_RgbPacksRedFirst()
         {
             using (var image = new Bitmap(8, 8))
             using (var target = new Bitmap(16, 16))

@@ -8,7 +8,7 @@ Public Class AutoRunTests
     End Function
 
     <Fact>
-    Sub J11_OkInTheAutoRunDialogTurnsAutoRunOnAndLocksTheGrid_AnythingElseLeavesItOff()
+    Sub OkInTheAutoRunDialogTurnsAutoRunOnAndLocksTheGrid_AnythingElseLeavesItOff()
         Ui.Run(
             Sub()
                 Dim form = ShowForm1(Row)

@@ -9,7 +9,7 @@ Public Class GridTests
     End Sub
 
     <Fact>
-    Sub J2_ModeCellClickCyclesMoveCopyDeleteInTheOptionColours()
+    Sub ModeCellClickCyclesMoveCopyDeleteInTheOptionColours()
         Ui.Run(
             Sub()
                 Dim form = ShowForm1(RowA)
@@ -23,7 +23,7 @@ Public Class GridTests
     End Sub
 
     <Fact>
-    Sub J3_FolderCellsTakeThePathOfTheirDialog_AskingBeforeAMissingFolder()
+    Sub FolderCellsTakeThePathOfTheirDialog_AskingBeforeAMissingFolder()
         Ui.Run(
             Sub()
                 Dim form = ShowForm1(RowA)
@@ -54,7 +54,7 @@ Public Class GridTests
     End Sub
 
     <Fact>
-    Sub J4_SubfolderCellClickToggles()
+    Sub SubfolderCellClickToggles()
         Ui.Run(
             Sub()
                 Dim form = ShowForm1(RowA)
@@ -67,7 +67,7 @@ Public Class GridTests
     End Sub
 
     <Fact>
-    Sub J5_TypedEditThatChangesTheTextIsOneUndoStep_ATypedRowGetsItsDefaults()
+    Sub TypedEditThatChangesTheTextIsOneUndoStep_ATypedRowGetsItsDefaults()
         Ui.Run(
             Sub()
                 Dim form = ShowForm1()
@@ -92,7 +92,7 @@ Public Class GridTests
     End Sub
 
     <Fact>
-    Sub J6_RowsAreInsertedAndDeletedFromTheirMenusAndToolbar_ThePlaceholderIsNot()
+    Sub RowsAreInsertedAndDeletedFromTheirMenusAndToolbar_ThePlaceholderIsNot()
         Ui.Run(
             Sub()
                 Dim form = ShowForm1(RowA, RowB)
@@ -125,7 +125,7 @@ Public Class GridTests
     End Sub
 
     <Fact>
-    Sub J7_CutCopyPasteAndDeleteCellData()
+    Sub CutCopyPasteAndDeleteCellData()
         Ui.Run(
             Sub()
                 Dim form = ShowForm1(RowA, RowB)
@@ -161,7 +161,7 @@ Public Class GridTests
     End Sub
 
     <Fact>
-    Sub J7_CtrlCCopiesTheSelectedRowAsTheCopyButtonDoes()
+    Sub CtrlCCopiesTheSelectedRowAsTheCopyButtonDoes()
         Ui.Run(
             Sub()
                 Dim form = ShowForm1(RowA)
@@ -175,7 +175,7 @@ Public Class GridTests
     End Sub
 
     <Fact>
-    Sub J8_CtrlZAndCtrlYUndoAndRedo_TheButtonsAndTooltipsFollow()
+    Sub CtrlZAndCtrlYUndoAndRedo_TheButtonsAndTooltipsFollow()
         Ui.Run(
             Sub()
                 Dim form = ShowForm1(RowA)
@@ -209,7 +209,7 @@ Public Class GridTests
     End Sub
 
     <Fact>
-    Sub J9_SortByTheRightClickedColumn_RunningNumbersIntoTheSortColumn()
+    Sub SortByTheRightClickedColumn_RunningNumbersIntoTheSortColumn()
         Ui.Run(
             Sub()
                 Dim form = ShowForm1(RowB, RowC, RowA)

@@ -60,7 +60,7 @@ Public Class RunTests
     End Function
 
     <Fact>
-    Sub J10_RunNowMovesCopiesAndDeletesTheMatchingFiles()
+    Sub RunNowMovesCopiesAndDeletesTheMatchingFiles()
         Ui.Run(
             Sub()
                 Files(src, "a.txt", "b.log", "c.tmp", "keep.dat")
@@ -222,7 +222,7 @@ Public Class RunTests
     End Function
 
     <Fact>
-    Sub J10_AfterTheTrayTheRunPanelAndItsCancelButtonAreShownAboveTheGrid()
+    Sub AfterTheTrayTheRunPanelAndItsCancelButtonAreShownAboveTheGrid()
         Ui.Run(
             Sub()
                 Files(src, "1.txt", "2.txt")
@@ -252,7 +252,7 @@ Public Class RunTests
     End Sub
 
     <Fact>
-    Sub J14_TheErrorLogOpensInTheDesktopsViewer_AndIsEmptiedAfterAQuestion()
+    Sub TheErrorLogOpensInTheDesktopsViewer_AndIsEmptiedAfterAQuestion()
         Ui.Run(
             Sub()
                 Dim opened = RecordOpened()

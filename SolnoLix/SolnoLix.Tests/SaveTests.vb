@@ -17,7 +17,7 @@ Public Class SaveTests
     End Sub
 
     <Fact>
-    Sub J13_SavedRuleSetsAreSavedNewOverwrittenLoadedAndDeleted()
+    Sub SavedRuleSetsAreSavedNewOverwrittenLoadedAndDeleted()
         Ui.Run(
             Sub()
                 Dim form = ShowForm1(RowA)

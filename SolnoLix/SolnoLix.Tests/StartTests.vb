@@ -1,7 +1,7 @@
 Public Class StartTests
 
     <Fact>
-    Sub J1_StartCreatesSettingsAndLog_RestoresBounds_AndReloadsTheLastLoadedSet()
+    Sub StartCreatesSettingsAndLog_RestoresBounds_AndReloadsTheLastLoadedSet()
         Ui.Run(
             Sub()
                 Dim form = ShowForm1()

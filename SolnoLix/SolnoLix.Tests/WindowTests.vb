@@ -4,7 +4,7 @@ Public Class WindowTests
     Private Shared ReadOnly Row As String() = {"コピー", "a.txt", "/a", "/x", "検索しない", "1"}
 
     <Fact>
-    Sub J12_OptionsDialog_ColoursRecolourTheGrid_WidthsAutomaticOrManual_EscapeCloses()
+    Sub OptionsDialog_ColoursRecolourTheGrid_WidthsAutomaticOrManual_EscapeCloses()
         Ui.Run(
             Sub()
                 Dim form = ShowForm1(Row)
@@ -33,7 +33,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Sub J15_MinimizingHidesBehindTheTrayIcon_ItsClickAndMenuBringItBackOrClose()
+    Sub MinimizingHidesBehindTheTrayIcon_ItsClickAndMenuBringItBackOrClose()
         Ui.Run(
             Sub()
                 Dim form = ShowForm1()
@@ -61,7 +61,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Sub J15_AnEditBeforeMinimizingIsStillThereWhenTheTrayIconBringsTheWindowBack()
+    Sub AnEditBeforeMinimizingIsStillThereWhenTheTrayIconBringsTheWindowBack()
         Ui.Run(
             Sub()
                 Dim form = ShowForm1(Row)
@@ -76,7 +76,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Sub J16_CloseAsksFirst_WritesTheWindowState_BoundsAfterAResize()
+    Sub CloseAsksFirst_WritesTheWindowState_BoundsAfterAResize()
         Ui.Run(
             Sub()
                 Dim form = ShowForm1()
