@@ -46,7 +46,7 @@ Partial Public Class Form1
 		Dim dgvnumberList As New List(Of Integer)
 
 		' Stops at RowCount - 2, so the last grid row is never read.
-		For rowIndex As Integer = 0 To lastRow - 1 Step 1
+		For rowIndex As Integer = 0 To lastRow - 1
 
 			Dim fromDirExists As Boolean = Directory.Exists(DataGridView1.Item(COLUMN_SOURCE, rowIndex).Value)
 			Dim toDirExists As Boolean = False

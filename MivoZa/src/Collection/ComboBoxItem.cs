@@ -7,7 +7,6 @@ namespace MivoZa.Collection
 
         public ComboBoxItem(T item, string name)
         {
-            m_name = "";
             m_item = item;
             m_name = name;
         }

@@ -29,7 +29,7 @@ namespace MivoZa.FileIO
             }
             finally
             {
-                if ((sw != null))
+                if (sw != null)
                 {
                     sw.Close();
                 }
@@ -58,7 +58,7 @@ namespace MivoZa.FileIO
             }
             finally
             {
-                if ((fs != null))
+                if (fs != null)
                 {
                     fs.Dispose();
                     fs.Close();

@@ -110,7 +110,7 @@ namespace MivoZa.FileIO
                 string changeLine = line;
 
                 //'['で始まり、']'で終わっていたらセクション行
-                if ((changeLine.Length > 0) && (changeLine[0].ToString() == "[") && (changeLine[changeLine.Length - 1].ToString() == "]"))
+                if (changeLine.Length > 0 && changeLine[0] == '[' && changeLine[changeLine.Length - 1] == ']')
                 {
                     //セクション名が置き換え元と一致する行だけ置き換えを作る
                     var oldToNewStr = changeLine == "[" + oldValue + "]" ? "[" + newValue + "]" : changeLine;

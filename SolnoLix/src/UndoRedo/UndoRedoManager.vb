@@ -143,7 +143,6 @@ Public Class UndoRedoManager
     redoStack.Clear()
     CanRedo = CanRedoCheck()
     TextUpdate()
-    Exit Sub
   End Sub
 
   ''' <summary>
@@ -169,7 +168,6 @@ Public Class UndoRedoManager
 
     'テキスト更新
     TextUpdate()
-    Exit Sub
   End Sub
 
   ''' <summary>
@@ -191,7 +189,6 @@ Public Class UndoRedoManager
     CanUndo = CanUndoCheck()
 
     TextUpdate()
-    Exit Sub
   End Sub
 
   ''' <summary>
