@@ -70,7 +70,7 @@ Partial Public Class Form1
 				dgvnumberList.Add(rowIndex + 1)
 			ElseIf CStr(DataGridView1.Item(COLUMN_FIND, rowIndex).Value) = "" Then
 				Dim dt As Date = DateTime.Now
-				Dim errMessage As String = CStr(dt) & " - 検索ファイル名不正(" & CStr(rowIndex + 1) & "行目)「検索ファイル名が指定されていません。」"
+				Dim errMessage As String = dt & " - 検索ファイル名不正(" & rowIndex + 1 & "行目)「検索ファイル名が指定されていません。」"
 				FileOpereation.TextWriter(Me.errLogFile, errMessage & ControlChars.CrLf,
 						   True, enc)
 
@@ -78,7 +78,7 @@ Partial Public Class Form1
 				Continue For
 			ElseIf Not fromDirExists Then
 				Dim dt As Date = DateTime.Now
-				Dim errMessage As String = CStr(dt) & " - 移動元フォルダ不正(" & CStr(rowIndex + 1) & "行目)「移動元フォルダが存在しません。」"
+				Dim errMessage As String = dt & " - 移動元フォルダ不正(" & rowIndex + 1 & "行目)「移動元フォルダが存在しません。」"
 				FileOpereation.TextWriter(Me.errLogFile, errMessage & ControlChars.CrLf,
 						   True, enc)
 
@@ -86,7 +86,7 @@ Partial Public Class Form1
 				Continue For
 			ElseIf Not toDirExists Then
 				Dim dt As Date = DateTime.Now
-				Dim errMessage As String = CStr(dt) & " - 移動先フォルダ不正(" & CStr(rowIndex + 1) & "行目)「移動先フォルダが存在しません。」"
+				Dim errMessage As String = dt & " - 移動先フォルダ不正(" & rowIndex + 1 & "行目)「移動先フォルダが存在しません。」"
 				FileOpereation.TextWriter(Me.errLogFile, errMessage & ControlChars.CrLf,
 						   True, enc)
 

@@ -238,12 +238,12 @@ Partial Public Class Form1
             For Num As Integer = 0 To RowCount - 1
                 With DataGridView1
                     ' Keys are the item name plus the row index, one set per row.
-                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.Mode & CStr(Num), CStr(.Item(COLUMN_MODE, Num).Value), INI_FILE)
-                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.FindFileName & CStr(Num), CStr(.Item(COLUMN_FIND, Num).Value), INI_FILE)
-                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.SourceFolder & CStr(Num), CStr(.Item(COLUMN_SOURCE, Num).Value), INI_FILE)
-                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.MoveFolder & CStr(Num), CStr(.Item(COLUMN_DESTINATION, Num).Value), INI_FILE)
-                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.SubFolder & CStr(Num), CStr(.Item(COLUMN_SUBFIND, Num).Value), INI_FILE)
-                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.Sort & CStr(Num), CStr(.Item(COLUMN_SORT, Num).Value), INI_FILE)
+                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.Mode & Num, CStr(.Item(COLUMN_MODE, Num).Value), INI_FILE)
+                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.FindFileName & Num, CStr(.Item(COLUMN_FIND, Num).Value), INI_FILE)
+                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.SourceFolder & Num, CStr(.Item(COLUMN_SOURCE, Num).Value), INI_FILE)
+                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.MoveFolder & Num, CStr(.Item(COLUMN_DESTINATION, Num).Value), INI_FILE)
+                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.SubFolder & Num, CStr(.Item(COLUMN_SUBFIND, Num).Value), INI_FILE)
+                    FileIO.Ini.WritePrivateProfileString(Section, SaveItem.Sort & Num, CStr(.Item(COLUMN_SORT, Num).Value), INI_FILE)
                 End With
             Next
         End If
@@ -321,7 +321,7 @@ Partial Public Class Form1
             Return True
         Else
             For i As Integer = 0 To SaveCount - 1
-                Dim SaveName As String = FileIO.Ini.GetPrivateProfileStringSs(SaveItem.Section & CStr(i), SaveItem.SaveName, INI_FILE, "")
+                Dim SaveName As String = FileIO.Ini.GetPrivateProfileStringSs(SaveItem.Section & i, SaveItem.SaveName, INI_FILE, "")
                 'newNameが指定されたSaveNameと一致していた場合、Falseを返す
                 If newName = SaveName Then
                     Return False
